@@ -1,0 +1,172 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class C002
+    Inherits sysPublic.frmBaseForm
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(C002))
+        Me.grpBox = New System.Windows.Forms.GroupBox
+        Me.chkC004 = New System.Windows.Forms.CheckBox
+        Me.lblC004 = New System.Windows.Forms.Label
+        Me.txtC003 = New System.Windows.Forms.TextBox
+        Me.txtC002 = New System.Windows.Forms.TextBox
+        Me.lblC003 = New System.Windows.Forms.Label
+        Me.lblC002 = New System.Windows.Forms.Label
+        Me.TabControl1 = New System.Windows.Forms.TabControl
+        Me.TabPage1 = New System.Windows.Forms.TabPage
+        Me.tvwResult = New System.Windows.Forms.TreeView
+        Me.grpBox.SuspendLayout()
+        Me.TabControl1.SuspendLayout()
+        Me.TabPage1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'imgLst
+        '
+        Me.imgLst.ImageStream = CType(resources.GetObject("imgLst.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.imgLst.Images.SetKeyName(0, "bullet_pink.png")
+        Me.imgLst.Images.SetKeyName(1, "bullet_orange.png")
+        Me.imgLst.Images.SetKeyName(2, "bullet_arrow_down.png")
+        Me.imgLst.Images.SetKeyName(3, "bullet_delete.png")
+        '
+        'grpBox
+        '
+        Me.grpBox.Controls.Add(Me.chkC004)
+        Me.grpBox.Controls.Add(Me.lblC004)
+        Me.grpBox.Controls.Add(Me.txtC003)
+        Me.grpBox.Controls.Add(Me.txtC002)
+        Me.grpBox.Controls.Add(Me.lblC003)
+        Me.grpBox.Controls.Add(Me.lblC002)
+        Me.grpBox.Location = New System.Drawing.Point(274, 56)
+        Me.grpBox.Name = "grpBox"
+        Me.grpBox.Size = New System.Drawing.Size(392, 105)
+        Me.grpBox.TabIndex = 0
+        Me.grpBox.TabStop = False
+        '
+        'chkC004
+        '
+        Me.chkC004.AutoSize = True
+        Me.chkC004.Location = New System.Drawing.Point(117, 77)
+        Me.chkC004.Name = "chkC004"
+        Me.chkC004.Size = New System.Drawing.Size(15, 14)
+        Me.chkC004.TabIndex = 2
+        Me.chkC004.UseVisualStyleBackColor = True
+        '
+        'lblC004
+        '
+        Me.lblC004.AutoSize = True
+        Me.lblC004.Location = New System.Drawing.Point(82, 78)
+        Me.lblC004.Name = "lblC004"
+        Me.lblC004.Size = New System.Drawing.Size(29, 12)
+        Me.lblC004.TabIndex = 5
+        Me.lblC004.Text = "停用"
+        '
+        'txtC003
+        '
+        Me.txtC003.Location = New System.Drawing.Point(117, 49)
+        Me.txtC003.Name = "txtC003"
+        Me.txtC003.Size = New System.Drawing.Size(184, 22)
+        Me.txtC003.TabIndex = 1
+        '
+        'txtC002
+        '
+        Me.txtC002.Location = New System.Drawing.Point(117, 21)
+        Me.txtC002.Name = "txtC002"
+        Me.txtC002.Size = New System.Drawing.Size(184, 22)
+        Me.txtC002.TabIndex = 0
+        '
+        'lblC003
+        '
+        Me.lblC003.AutoSize = True
+        Me.lblC003.Location = New System.Drawing.Point(82, 54)
+        Me.lblC003.Name = "lblC003"
+        Me.lblC003.Size = New System.Drawing.Size(29, 12)
+        Me.lblC003.TabIndex = 4
+        Me.lblC003.Text = "名稱"
+        '
+        'lblC002
+        '
+        Me.lblC002.AutoSize = True
+        Me.lblC002.Location = New System.Drawing.Point(82, 26)
+        Me.lblC002.Name = "lblC002"
+        Me.lblC002.Size = New System.Drawing.Size(29, 12)
+        Me.lblC002.TabIndex = 3
+        Me.lblC002.Text = "編號"
+        '
+        'TabControl1
+        '
+        Me.TabControl1.Controls.Add(Me.TabPage1)
+        Me.TabControl1.Dock = System.Windows.Forms.DockStyle.Left
+        Me.TabControl1.Location = New System.Drawing.Point(0, 35)
+        Me.TabControl1.Name = "TabControl1"
+        Me.TabControl1.SelectedIndex = 0
+        Me.TabControl1.Size = New System.Drawing.Size(268, 497)
+        Me.TabControl1.TabIndex = 1
+        '
+        'TabPage1
+        '
+        Me.TabPage1.Controls.Add(Me.tvwResult)
+        Me.TabPage1.Location = New System.Drawing.Point(4, 21)
+        Me.TabPage1.Name = "TabPage1"
+        Me.TabPage1.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage1.Size = New System.Drawing.Size(260, 472)
+        Me.TabPage1.TabIndex = 0
+        Me.TabPage1.Text = "內容"
+        Me.TabPage1.UseVisualStyleBackColor = True
+        '
+        'tvwResult
+        '
+        Me.tvwResult.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tvwResult.ImageIndex = 0
+        Me.tvwResult.ImageList = Me.imgLst
+        Me.tvwResult.Location = New System.Drawing.Point(3, 3)
+        Me.tvwResult.Name = "tvwResult"
+        Me.tvwResult.SelectedImageIndex = 2
+        Me.tvwResult.ShowRootLines = False
+        Me.tvwResult.Size = New System.Drawing.Size(254, 466)
+        Me.tvwResult.TabIndex = 0
+        '
+        'C002
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.ClientSize = New System.Drawing.Size(678, 554)
+        Me.Controls.Add(Me.grpBox)
+        Me.Controls.Add(Me.TabControl1)
+        Me.Name = "C002"
+        Me.Text = "C002 部門資料設置"
+        Me.Controls.SetChildIndex(Me.TabControl1, 0)
+        Me.Controls.SetChildIndex(Me.grpBox, 0)
+        Me.grpBox.ResumeLayout(False)
+        Me.grpBox.PerformLayout()
+        Me.TabControl1.ResumeLayout(False)
+        Me.TabPage1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents grpBox As System.Windows.Forms.GroupBox
+    Friend WithEvents chkC004 As System.Windows.Forms.CheckBox
+    Friend WithEvents lblC004 As System.Windows.Forms.Label
+    Friend WithEvents txtC003 As System.Windows.Forms.TextBox
+    Friend WithEvents txtC002 As System.Windows.Forms.TextBox
+    Friend WithEvents lblC003 As System.Windows.Forms.Label
+    Friend WithEvents lblC002 As System.Windows.Forms.Label
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents tvwResult As System.Windows.Forms.TreeView
+
+End Class

@@ -1,0 +1,66 @@
+Partial Public Class L001
+    Inherits sysPublic.frmBaseForm
+
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents tbResult As System.Windows.Forms.TabControl
+    Friend WithEvents tbpPass As System.Windows.Forms.TabPage
+    Friend WithEvents tbpTin As System.Windows.Forms.TabPage
+    Friend WithEvents tbpSteel As System.Windows.Forms.TabPage
+    Friend WithEvents tbpScraper As System.Windows.Forms.TabPage
+    Friend WithEvents tbpUpLoadIsn As System.Windows.Forms.TabPage
+    Friend WithEvents tbpRepairMain As System.Windows.Forms.TabPage
+    Friend WithEvents tbpReWork As System.Windows.Forms.TabPage
+    Friend WithEvents tbpPkg As System.Windows.Forms.TabPage
+    Friend WithEvents tbpShipment As System.Windows.Forms.TabPage
+    Friend WithEvents lblMdl As System.Windows.Forms.Label
+    Friend WithEvents txtMdl As System.Windows.Forms.TextBox
+    Friend WithEvents lblWo As System.Windows.Forms.Label
+    Friend WithEvents txtWo As System.Windows.Forms.TextBox
+    Friend WithEvents txtIsn As System.Windows.Forms.TextBox
+    Friend WithEvents lblIsn As System.Windows.Forms.Label
+    Friend WithEvents tblPass As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents tbRoute As System.Windows.Forms.TabControl
+    Friend WithEvents tbpRoute As System.Windows.Forms.TabPage
+    Public WithEvents dgvPass As System.Windows.Forms.DataGridView
+    Friend WithEvents TableLayoutPanel2 As System.Windows.Forms.TableLayoutPanel
+    Public WithEvents dgvTin As System.Windows.Forms.DataGridView
+    Friend WithEvents tbTin As System.Windows.Forms.TabControl
+    Friend WithEvents tbpTinUse As System.Windows.Forms.TabPage
+    Friend WithEvents tbpTinIsn As System.Windows.Forms.TabPage
+    Friend WithEvents TableLayoutPanel3 As System.Windows.Forms.TableLayoutPanel
+    Public WithEvents dgvMdlRoute As System.Windows.Forms.DataGridView
+    Friend WithEvents TableLayoutPanel4 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents btnExpTinUse As System.Windows.Forms.Button
+    Friend WithEvents btnFindTinUse As System.Windows.Forms.Button
+    Public WithEvents dgvTinUse As System.Windows.Forms.DataGridView
+    Friend WithEvents TableLayoutPanel5 As System.Windows.Forms.TableLayoutPanel
+    Public WithEvents dgvTinIsn As System.Windows.Forms.DataGridView
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents btnExpTinIsn As System.Windows.Forms.Button
+    Friend WithEvents btnFindTinIsn As System.Windows.Forms.Button
+    Friend WithEvents TableLayoutPanel6 As System.Windows.Forms.TableLayoutPanel
+    Public WithEvents dgvSteel As System.Windows.Forms.DataGridView
+    Friend WithEvents tbSteel As System.Windows.Forms.TabControl
+    Friend WithEvents tbpSteelLst As System.Windows.Forms.TabPage
+    Friend WithEvents TableLayoutPanel7 As System.Windows.Forms.TableLayoutPanel
+    Public WithEvents dgvSteelLst As System.Windows.Forms.DataGridView
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents btnExpSteelLst As System.Windows.Forms.Button
+    Friend WithEvents btnFindSteelLst As System.Windows.Forms.Button
+    Friend WithEvents rdoSteelAll As System.Windows.Forms.RadioButton
+    Friend WithEvents txtSteelTop As System.Windows.Forms.TextBox
+    Friend WithEvents rdoSteelTop As System.Windows.Forms.RadioButton
+    Friend WithEvents TableLayoutPanel8 As System.Windows.Forms.TableLayoutPanel
+    Public WithEvents dgvScraper As System.Windows.Forms.DataGridView
+    Friend WithEvents tbScraper As System.Windows.Forms.TabControl
+    Friend WithEvents tbpScraperLst As System.Windows.Forms.TabPage
+    Friend WithEvents TableLayoutPanel9 As System.Windows.Forms.TableLayoutPanel
+    Public WithEvents dgvScraperLst As System.Windows.Forms.DataGridView
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents rdoScraperAll As System.Windows.Forms.RadioButton
+    Friend WithEvents txtScraperTop As System.Windows.Forms.TextBox
+    Friend WithEvents rdoScraperTop As System.Windows.Forms.RadioButton
+End Class

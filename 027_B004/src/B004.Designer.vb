@@ -1,0 +1,152 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class B004
+    Inherits sysPublic.frmBaseForm
+
+    'Form 重寫 Dispose 以清除元件清單。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    '為 Windows Form 設計工具的必要項
+    Private components As System.ComponentModel.IContainer
+
+    '注意: 以下為 Windows Form 設計工具所需的程序
+    '可以使用 Windows Form 設計工具進行修改。
+    '請不要使用程式碼編輯器進行修改。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(B004))
+        Me.grpBox = New System.Windows.Forms.GroupBox
+        Me.lblC003 = New System.Windows.Forms.Label
+        Me.tvwC003 = New System.Windows.Forms.TreeView
+        Me.cboC002 = New System.Windows.Forms.ComboBox
+        Me.lblC002 = New System.Windows.Forms.Label
+        Me.TabControl1 = New System.Windows.Forms.TabControl
+        Me.TabPage1 = New System.Windows.Forms.TabPage
+        Me.tvwResult = New System.Windows.Forms.TreeView
+        Me.grpBox.SuspendLayout()
+        Me.TabControl1.SuspendLayout()
+        Me.TabPage1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'imgLst
+        '
+        Me.imgLst.ImageStream = CType(resources.GetObject("imgLst.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.imgLst.Images.SetKeyName(0, "bullet_pink.png")
+        Me.imgLst.Images.SetKeyName(1, "bullet_orange.png")
+        Me.imgLst.Images.SetKeyName(2, "bullet_arrow_down.png")
+        Me.imgLst.Images.SetKeyName(3, "bullet_delete.png")
+        '
+        'grpBox
+        '
+        Me.grpBox.Controls.Add(Me.lblC003)
+        Me.grpBox.Controls.Add(Me.tvwC003)
+        Me.grpBox.Controls.Add(Me.cboC002)
+        Me.grpBox.Controls.Add(Me.lblC002)
+        Me.grpBox.Location = New System.Drawing.Point(274, 56)
+        Me.grpBox.Name = "grpBox"
+        Me.grpBox.Size = New System.Drawing.Size(392, 210)
+        Me.grpBox.TabIndex = 0
+        Me.grpBox.TabStop = False
+        '
+        'lblC003
+        '
+        Me.lblC003.AutoSize = True
+        Me.lblC003.Location = New System.Drawing.Point(45, 47)
+        Me.lblC003.Name = "lblC003"
+        Me.lblC003.Size = New System.Drawing.Size(53, 12)
+        Me.lblC003.TabIndex = 3
+        Me.lblC003.Text = "所屬角色"
+        '
+        'tvwC003
+        '
+        Me.tvwC003.ImageIndex = 1
+        Me.tvwC003.ImageList = Me.imgLst
+        Me.tvwC003.Location = New System.Drawing.Point(104, 47)
+        Me.tvwC003.Name = "tvwC003"
+        Me.tvwC003.SelectedImageIndex = 2
+        Me.tvwC003.ShowRootLines = False
+        Me.tvwC003.Size = New System.Drawing.Size(214, 145)
+        Me.tvwC003.TabIndex = 1
+        '
+        'cboC002
+        '
+        Me.cboC002.FormattingEnabled = True
+        Me.cboC002.Location = New System.Drawing.Point(104, 21)
+        Me.cboC002.Name = "cboC002"
+        Me.cboC002.Size = New System.Drawing.Size(214, 20)
+        Me.cboC002.TabIndex = 0
+        '
+        'lblC002
+        '
+        Me.lblC002.AutoSize = True
+        Me.lblC002.Location = New System.Drawing.Point(57, 25)
+        Me.lblC002.Name = "lblC002"
+        Me.lblC002.Size = New System.Drawing.Size(41, 12)
+        Me.lblC002.TabIndex = 2
+        Me.lblC002.Text = "用戶名"
+        '
+        'TabControl1
+        '
+        Me.TabControl1.Controls.Add(Me.TabPage1)
+        Me.TabControl1.Dock = System.Windows.Forms.DockStyle.Left
+        Me.TabControl1.Location = New System.Drawing.Point(0, 35)
+        Me.TabControl1.Name = "TabControl1"
+        Me.TabControl1.SelectedIndex = 0
+        Me.TabControl1.Size = New System.Drawing.Size(268, 497)
+        Me.TabControl1.TabIndex = 1
+        '
+        'TabPage1
+        '
+        Me.TabPage1.Controls.Add(Me.tvwResult)
+        Me.TabPage1.Location = New System.Drawing.Point(4, 21)
+        Me.TabPage1.Name = "TabPage1"
+        Me.TabPage1.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage1.Size = New System.Drawing.Size(260, 472)
+        Me.TabPage1.TabIndex = 0
+        Me.TabPage1.Text = "角色"
+        Me.TabPage1.UseVisualStyleBackColor = True
+        '
+        'tvwResult
+        '
+        Me.tvwResult.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tvwResult.ImageIndex = 0
+        Me.tvwResult.ImageList = Me.imgLst
+        Me.tvwResult.Location = New System.Drawing.Point(3, 3)
+        Me.tvwResult.Name = "tvwResult"
+        Me.tvwResult.SelectedImageIndex = 2
+        Me.tvwResult.ShowRootLines = False
+        Me.tvwResult.Size = New System.Drawing.Size(254, 466)
+        Me.tvwResult.TabIndex = 0
+        '
+        'B004
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.ClientSize = New System.Drawing.Size(678, 554)
+        Me.Controls.Add(Me.grpBox)
+        Me.Controls.Add(Me.TabControl1)
+        Me.Name = "B004"
+        Me.Text = "B004 用戶角色設置"
+        Me.Controls.SetChildIndex(Me.TabControl1, 0)
+        Me.Controls.SetChildIndex(Me.grpBox, 0)
+        Me.grpBox.ResumeLayout(False)
+        Me.grpBox.PerformLayout()
+        Me.TabControl1.ResumeLayout(False)
+        Me.TabPage1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents grpBox As System.Windows.Forms.GroupBox
+    Friend WithEvents lblC003 As System.Windows.Forms.Label
+    Friend WithEvents tvwC003 As System.Windows.Forms.TreeView
+    Friend WithEvents cboC002 As System.Windows.Forms.ComboBox
+    Friend WithEvents lblC002 As System.Windows.Forms.Label
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents tvwResult As System.Windows.Forms.TreeView
+End Class
