@@ -23,7 +23,7 @@ Public Class C012
         dgvResult.Rows.Clear()
         For i As Integer = 0 To fDtDgvResult.Rows.Count - 1
             ' The grid is filled by hand and shows only c002 and c003.
-            dgvResult.Rows.Add(fDtDgvResult(i)("c002"), fDtDgvResult(i)("c003"))
+            dgvResult.Rows.Add(fDtDgvResult.Rows(i)("c002"), fDtDgvResult.Rows(i)("c003"))
         Next
     End Sub
 

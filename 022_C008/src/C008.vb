@@ -85,7 +85,7 @@ Public Class C008
                 .Value = c006.Trim
             End With
             With sqlCmd.Parameters.Add("@c007", SqlDbType.Int)
-                .Value = sysPublic.clsPublic.gUserLoginInfo.UserID()   '建立者
+                .Value = sysPublic.clsPublic.gUserLoginInfo.UserID   '建立者
             End With
 
             If blnAddNew = True Then

@@ -396,7 +396,7 @@ Public Class D002
         Dim iSeco As Double
         If Me.Tag = "D002" Then
             ' The warming deadline is the begin time plus c015 hours.
-            dateEnd = DateAdd(DateInterval.Hour, Convert.ToDouble(nUDC015.Value), lblBegin.Text)  '結束時間
+            dateEnd = DateAdd(DateInterval.Hour, Convert.ToDouble(nUDC015.Value), CDate(lblBegin.Text))  '結束時間
             iSum = DateDiff(DateInterval.Second, DateTime.Now, dateEnd)
 
             ' For example, iSum = 5025 gives 1 hour, 23 minutes and 45 seconds, shown as
@@ -417,7 +417,7 @@ Public Class D002
         Else
             ' The mixing deadline is the begin time plus c018 minutes. Hours are not computed, so
             ' the display always starts with "00".
-            dateEnd = DateAdd(DateInterval.Minute, Convert.ToDouble(nUDC018.Value), lblBegin.Text)  '結束時間
+            dateEnd = DateAdd(DateInterval.Minute, Convert.ToDouble(nUDC018.Value), CDate(lblBegin.Text))  '結束時間
             iSum = DateDiff(DateInterval.Second, DateTime.Now, dateEnd)
 
             iMini = iSum \ 60

@@ -339,21 +339,21 @@ Public Class G001
             TB039DataRet = fSysSet.gShowFormsSearchData(strSQL, 2, 800, 438)
 
             If (TB039DataRet.DlgResult = DialogResult.OK) Then
-                txtC002.Tag = TB039DataRet.ReturnValues.Item(0)
-                cboC005.SelectedValue = TB039DataRet.ReturnValues.Item(1)
-                txtC002.Text = TB039DataRet.ReturnValues.Item(2).Trim()
-                txtC003.Text = TB039DataRet.ReturnValues.Item(3).Trim()
-                txtC003Name.Text = TB039DataRet.ReturnValues.Item(4).Trim()
-                txtC004.Text = TB039DataRet.ReturnValues.Item(5).Trim()
+                txtC002.Tag = TB039DataRet.ReturnValues(0)
+                cboC005.SelectedValue = TB039DataRet.ReturnValues(1)
+                txtC002.Text = TB039DataRet.ReturnValues(2).Trim()
+                txtC003.Text = TB039DataRet.ReturnValues(3).Trim()
+                txtC003Name.Text = TB039DataRet.ReturnValues(4).Trim()
+                txtC004.Text = TB039DataRet.ReturnValues(5).Trim()
 
                 ' Index 6, the type name, is skipped because the combo was already set from the
                 ' code at index 1.
-                txtC006.Text = TB039DataRet.ReturnValues.Item(7)
-                dtC007.Value = TB039DataRet.ReturnValues.Item(8)
-                dtC008.Value = TB039DataRet.ReturnValues.Item(9)
+                txtC006.Text = TB039DataRet.ReturnValues(7)
+                dtC007.Value = TB039DataRet.ReturnValues(8)
+                dtC008.Value = TB039DataRet.ReturnValues(9)
                 ' The quantity box only accepts 1 to 1,000,000, so a stored value outside that
                 ' range throws here and ends up in sbInfo.
-                nUpC009.Value = TB039DataRet.ReturnValues.Item(10)
+                nUpC009.Value = TB039DataRet.ReturnValues(10)
 
                 '設定查詢 Tool Bar
                 fSetFindToolBar()
@@ -375,8 +375,8 @@ Public Class G001
             TB039DataRet = fSysSet.gShowFormsSearchData(strSQL, 0, 532, 438)
 
             If TB039DataRet.DlgResult = DialogResult.OK Then
-                txtC003.Text = TB039DataRet.ReturnValues.Item(0).Trim()
-                txtC003Name.Text = TB039DataRet.ReturnValues.Item(1).Trim()
+                txtC003.Text = TB039DataRet.ReturnValues(0).Trim()
+                txtC003Name.Text = TB039DataRet.ReturnValues(1).Trim()
                 cboC005.Focus()
             End If
         Catch ex As Exception

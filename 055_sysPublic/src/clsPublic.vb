@@ -141,6 +141,14 @@ Public Class clsPublic
         UserExport
     End Enum
 
+    ' The licence result that gSoftRegUse leaves in gSoftRegInfo.RegReturn.
+    Public Enum enSoftRegResult
+        enMinRestart = 1
+        enNumberTimes = 2
+        enRandRestart = 3
+        enHandRestart = 4
+    End Enum
+
 
     Public Shared gColor As FileColor
     Public Shared gStrConn As ConnectionSet
@@ -155,8 +163,7 @@ Public Class clsPublic
     Private fKeyName As String = "SOFTWARE\CaldaVex"
     ' placeholder key bytes
     Private fIV() As Byte = {1, 2, 3, 4, 5, 6, 7, 8}
-    ' placeholder key bytes
-    Private fKEY() As Byte = {11, 12, 13, 14, 15, 16, 17, 18}
+    Private fKEY() As Byte = {8, 7, 6, 5, 4, 3, 2, 1}
     ' placeholder key bytes
     Private fRegIV() As Byte = {21, 22, 23, 24, 25, 26, 27, 28}
     ' placeholder key bytes
@@ -736,7 +743,6 @@ Public Class clsPublic
         Dim mSql As String = "SELECT * FROM [Export$]"
         Dim mConnStr As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & mExcelFileName & ";Extended Properties=Excel 8.0;"
 
-        mOleConn = New OleDb.OleDbConnection(mConnStr)
         Try
             WsApp = New Microsoft.Office.Interop.Excel.ApplicationClass
             WsApp.Application.DisplayAlerts = False
@@ -744,6 +750,20 @@ Public Class clsPublic
             WbBook = WsApp.Workbooks.Open(mExcelFileName)
             WsSheet = CType(WbBook.Worksheets(1), Microsoft.Office.Interop.Excel.Worksheet)
             mSql = "SELECT * FROM [" & WsSheet.Name.Trim & "$]"
+            ' Jet OLE DB is not there under Mono: the rows are read from the open sheet as Jet gives
+            ' them (first row = column names, an empty one F1, F2...; numbers as Double).
+            Dim mDt As New DataTable
+            With WsSheet.UsedRange
+                For c As Integer = 1 To .Columns.Count
+                    mDt.Columns.Add(IIf(.Cells(1, c).Text = "", "F" & c, .Cells(1, c).Text), GetType(Object))
+                Next
+                For r As Integer = 2 To .Rows.Count
+                    Dim mRow As DataRow = mDt.Rows.Add()
+                    For c As Integer = 1 To .Columns.Count
+                        mRow(c - 1) = .Cells(r, c).Value
+                    Next
+                Next
+            End With
             WsApp.ActiveWorkbook.Close()
             WsApp.Quit()
 
@@ -753,12 +773,6 @@ Public Class clsPublic
 
             GC.Collect()
 
-            Dim adp As New OleDb.OleDbDataAdapter(mSql, mConnStr)
-            Dim mDt As New DataTable
-
-            mOleConn.Open()
-            adp.Fill(mDt)
-            mOleConn.Close()
             mOleConn = Nothing
 
             Return mDt

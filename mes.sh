@@ -1,0 +1,46 @@
+#!/bin/bash
+# One command for each step: ./mes.sh install | build | db | test | start | cntsvr | restore
+# The install folder is bin/ (programs, sysPublic.dll, libkernel32.so, AppSet.ini; screens in bin/dll).
+set -euo pipefail
+cd "$(dirname "$0")"
+export MONO_IOMAP=all
+PGDB=${PGDB:-mes} PGUSER_MES=${PGUSER_MES:-mes} PGPASS_MES=${PGPASS_MES:-mes}
+SQLSERVER_PORT=${SQLSERVER_PORT:-1433}
+
+install() {  # the Debian packages the build, the programs and the tests need
+  command -v mono >/dev/null && command -v xvfb-run >/dev/null && command -v pg_ctlcluster >/dev/null && return
+  apt-get update -qq
+  DEBIAN_FRONTEND=noninteractive apt-get install -y -qq mono-complete xvfb xauth postgresql >/dev/null
+}
+
+build() {
+  dotnet build MES.sln -nologo -v q
+  cc -shared -fPIC -O2 -o bin/libkernel32.so stubs/kernel32/kernel32.c
+  mkdir -p bin/dll bin/rpt
+}
+
+db() {  # PostgreSQL, the MES database from database/, and the SQL Server stand-in on 127.0.0.1
+  pg_ctlcluster 15 main start 2>/dev/null || true
+  su postgres -c "psql -qc \"do \\\$\\\$ begin if not exists (select from pg_roles where rolname='$PGUSER_MES') then create role $PGUSER_MES login password '$PGPASS_MES' createdb; end if; end \\\$\\\$\""
+  su postgres -c "dropdb --if-exists -f $PGDB && createdb -O $PGUSER_MES $PGDB"
+  for f in database/*.sql; do [ -e "$f" ] && PGPASSWORD=$PGPASS_MES psql -q -v ON_ERROR_STOP=1 -h 127.0.0.1 -U $PGUSER_MES -d $PGDB -f "$f"; done
+  [ -d stubs/SqlServer ] || return 0
+  if ! (echo > /dev/tcp/127.0.0.1/$SQLSERVER_PORT) 2>/dev/null; then
+    nohup dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll $SQLSERVER_PORT > bin/sqlserver.log 2>&1 &
+    for i in $(seq 50); do (echo > /dev/tcp/127.0.0.1/$SQLSERVER_PORT) 2>/dev/null && break; sleep 0.2; done
+  fi
+}
+
+test() {
+  build; db
+  cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* bin/
+  xvfb-run -a mono bin/xunit.console.exe bin/MES.Tests.dll -noappdomain -parallel none -noshadow | tee bin/test.log
+  sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' bin/test.log |
+    awk '{t+=$1; f+=$2+$3; s+=$4} END {printf "%d passed, %d failed, %d skipped\n", t-f-s, f, s; exit (f>0)}'
+}
+
+start()   { build; db; mono bin/MES.exe; }
+cntsvr()  { build; mono bin/CntSvr.exe; }
+restore() { build; mono bin/RestoreDatabase.exe; }
+
+"${@:-build}"
