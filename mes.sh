@@ -34,7 +34,7 @@ db() {  # PostgreSQL, the MES database from database/, and the SQL Server stand-
 test() {
   build; db
   cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* bin/
-  xvfb-run -a mono bin/xunit.console.exe bin/MES.Tests.dll -noappdomain -parallel none -noshadow | tee bin/test.log
+  xvfb-run -a mono bin/xunit.console.exe bin/MES.Tests.dll -noappdomain -parallel none -noshadow "$@" | tee bin/test.log
   sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' bin/test.log |
     awk '{t+=$1; f+=$2+$3; s+=$4} END {printf "%d passed, %d failed, %d skipped\n", t-f-s, f, s; exit (f>0)}'
 }

@@ -1,0 +1,37 @@
+''' <summary>
+''' Starts the way the program does: CntSvr saves the connection to AppSet.ini, the start program's
+''' gStartUp reads it, and the seeded administrator logs in (licence check included).
+''' </summary>
+Public Module Start
+    Public ReadOnly Port As String = If(Environment.GetEnvironmentVariable("SQLSERVER_PORT"), "1433")
+    Private fLoggedIn As Boolean
+
+    ''' <summary>CntSvr's own save, with the given password; returns the messages it showed.</summary>
+    Public Function SaveConnection(ByVal pwd As String) As List(Of String)
+        Using frm As New CntSvr.frmConnectServer
+            frm.Show()
+            frm.Controls.Find("txtServer", True)(0).Text = "127.0.0.1," & Port
+            CType(frm.Controls.Find("cboType", True)(0), ComboBox).SelectedIndex = 1
+            frm.Controls.Find("txtData", True)(0).Text = If(Environment.GetEnvironmentVariable("PGDB"), "mes")
+            frm.Controls.Find("txtUid", True)(0).Text = "mes"
+            frm.Controls.Find("txtPwd", True)(0).Text = pwd
+            frm.Controls.Find("txtTime", True)(0).Text = "30"
+            Return Click(frm, "btnOk")
+        End Using
+    End Function
+
+    ''' <summary>Once per run: the connection, gStartUp and the administrator's login.</summary>
+    Public Sub Login()
+        If fLoggedIn Then Exit Sub
+        SaveConnection("mes")
+        Assert.True(MES.modMain.gStartUp())
+        Assert.Equal("", MES.modMain.gLogin("admin", "admin"))
+        fLoggedIn = True
+    End Sub
+
+    ''' <summary>Opens a menu entry as the main window does (Tag = code, from the dll folder).</summary>
+    Public Function Open(ByVal code As String) As Form
+        Login()
+        Return MES.modMain.gOpenMenuForm(code)
+    End Function
+End Module
