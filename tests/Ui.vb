@@ -39,6 +39,12 @@ Public Module Ui
 
     ''' <summary>The pick list (frmSearchData) takes the first row that holds this text; "" takes the first row.</summary>
     Public Pick As String = ""
+    ''' <summary>The file that a file dialog takes; "" keeps the name the code proposed.</summary>
+    Public FileName As String = ""
+
+    Private Function fAll(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(fAll(x)))
+    End Function
 
     Private Sub fTick(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -52,6 +58,12 @@ Public Module Ui
                 If row IsNot Nothing Then dgv.ClearSelection() : row.Selected = True
                 fMessages.Add("pick:" & If(row Is Nothing, "", row.Cells(0).Value & ""))
                 Item(f, "btnOK").PerformClick()
+            ElseIf f.Text = "Save As" OrElse f.Text = "Open" Then
+                ' Mono's file dialog: the file name goes into its name box, then its Save/Open button.
+                Dim all = fAll(f)
+                If FileName <> "" Then all.OfType(Of ComboBox)().First(Function(c) c.Visible AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
+                fMessages.Add(f.Text)
+                all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = f.Text.Split(" "c)(0)).PerformClick()
             Else
                 fMessages.Add(If(TypeOf f Is frmError, CType(f, frmError).txtErr.Text, f.Text))
                 f.DialogResult = DialogResult.OK
