@@ -3,7 +3,7 @@
 # The install folder is bin/ (programs, sysPublic.dll, libkernel32.so, AppSet.ini; screens in bin/dll).
 set -euo pipefail
 cd "$(dirname "$0")"
-export MONO_IOMAP=all
+export MONO_IOMAP=all PATH="$PWD/bin:$PATH"
 PGDB=${PGDB:-mes} PGUSER_MES=${PGUSER_MES:-mes} PGPASS_MES=${PGPASS_MES:-mes}
 SQLSERVER_PORT=${SQLSERVER_PORT:-1433}
 
@@ -16,6 +16,7 @@ install() {  # the Debian packages the build, the programs and the tests need
 build() {
   dotnet build MES.sln -nologo -v q
   cc -shared -fPIC -O2 -o bin/libkernel32.so stubs/kernel32/kernel32.c
+  chmod +x bin/net.exe
   mkdir -p bin/dll bin/rpt
 }
 
