@@ -18,12 +18,13 @@ build() {
   cc -shared -fPIC -O2 -o bin/libkernel32.so stubs/kernel32/kernel32.c
   chmod +x bin/net.exe
   mkdir -p bin/dll bin/rpt
+  if [ -d rpt ]; then cp rpt/*.xls bin/rpt/; fi
 }
 
 db() {  # PostgreSQL, the MES database from database/, and the SQL Server stand-in on 127.0.0.1
   pg_ctlcluster 15 main start 2>/dev/null || true
   su postgres -c "psql -qc \"do \\\$\\\$ begin if not exists (select from pg_roles where rolname='$PGUSER_MES') then create role $PGUSER_MES login password '$PGPASS_MES' createdb; end if; end \\\$\\\$\""
-  su postgres -c "dropdb --if-exists -f $PGDB && createdb -O $PGUSER_MES $PGDB"
+  su postgres -c "dropdb --if-exists -f $PGDB && createdb -E UTF8 -T template0 -O $PGUSER_MES $PGDB"
   for f in database/*.sql; do [ -e "$f" ] && PGPASSWORD=$PGPASS_MES psql -q -v ON_ERROR_STOP=1 -h 127.0.0.1 -U $PGUSER_MES -d $PGDB -f "$f"; done
   [ -d stubs/SqlServer ] || return 0
   if ! (echo > /dev/tcp/127.0.0.1/$SQLSERVER_PORT) 2>/dev/null; then
