@@ -23,9 +23,13 @@ Public Module Start
     ''' <summary>Once per run: the connection, gStartUp and the administrator's login.</summary>
     Public Sub Login()
         If fLoggedIn Then Exit Sub
-        SaveConnection("mes")
-        Assert.True(MES.modMain.gStartUp())
-        Assert.Equal("", MES.modMain.gLogin("admin", "admin"))
+        Dim msgs = SaveConnection("mes")
+        Dim started As Boolean, strLogin As String = ""
+        msgs.AddRange(Ui.Run(Sub()
+                                 started = MES.modMain.gStartUp()
+                                 If started Then strLogin = MES.modMain.gLogin("admin", "admin")
+                             End Sub))
+        Assert.True(started AndAlso strLogin = "", String.Join(" | ", msgs) & " " & strLogin)
         fLoggedIn = True
     End Sub
 

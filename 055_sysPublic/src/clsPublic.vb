@@ -222,13 +222,13 @@ Public Class clsPublic
     End Function
 
     Private Function Md5Decrypt(ByVal Source As String) As String
-        Dim fKey() As Byte = Convert.FromBase64String(Source)
+        Dim mBuf() As Byte = Convert.FromBase64String(Source)
 
         Dim mDES As New System.Security.Cryptography.DESCryptoServiceProvider
         mDES.Key = fIV
         mDES.IV = fKEY
         Try
-            Dim ms As New MemoryStream(fKey, 0, fKey.Length)
+            Dim ms As New MemoryStream(mBuf, 0, mBuf.Length)
             Dim mCrpt As System.Security.Cryptography.ICryptoTransform = mDES.CreateDecryptor
             Dim cs As New System.Security.Cryptography.CryptoStream(ms, mCrpt, System.Security.Cryptography.CryptoStreamMode.Read)
             Dim sr As New StreamReader(cs, Encoding.Default)
