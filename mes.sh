@@ -23,7 +23,7 @@ build() {
 
 db() {  # PostgreSQL, the MES database from database/, and the SQL Server stand-in on 127.0.0.1
   pg_ctlcluster 15 main start 2>/dev/null || true
-  su postgres -c "psql -qc \"do \\\$\\\$ begin if not exists (select from pg_roles where rolname='$PGUSER_MES') then create role $PGUSER_MES login password '$PGPASS_MES' createdb; end if; end \\\$\\\$\""
+  su postgres -c "psql -qc \"do \\\$\\\$ begin if not exists (select from pg_roles where rolname='$PGUSER_MES') then create role $PGUSER_MES login password '$PGPASS_MES' createdb; end if; alter role $PGUSER_MES createdb; end \\\$\\\$\""
   su postgres -c "dropdb --if-exists -f $PGDB && createdb -E UTF8 -T template0 -O $PGUSER_MES $PGDB"
   for f in database/*.sql; do [ -e "$f" ] && PGPASSWORD=$PGPASS_MES psql -q -v ON_ERROR_STOP=1 -h 127.0.0.1 -U $PGUSER_MES -d $PGDB -f "$f"; done
   [ -d stubs/SqlServer ] || return 0

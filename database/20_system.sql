@@ -36,28 +36,24 @@ create view v_t22 as select k.c001 id, s.c003 || ' ' || coalesce(s.c004, '') mac
   b.c002 || ' ' || coalesce(b.c004, '') unlockeduserdesc, k.c006 unlockedtime
   from tbl022 k join tbl031 s on s.c001 = k.c002 left join tbl030 l on l.c001 = s.c002
   left join tbl020 r on r.c001 = s.c005 left join tbl001 a on a.c001 = k.c003 left join tbl001 b on b.c001 = k.c005;
--- the online sessions (Z001's global temp tables '##'+db_name()+..., one row each) of live backends
-create view v_online as select '##' || current_database() || '_' || o.c001 "name", o.c004 "User Name",
-  o.c005 "Department Name", o.c006 "Computer Name", o.c007 "Computer IP", o.c008 "Computer MAC", o.c009 "Login Time"
-  from sys_online o where exists (select 1 from pg_stat_activity a where a.pid = o.c002);
 
 ---------------------------------------------------------------- start: session, server id, shift
--- records the session of a user on a computer; @Return 0 when the licensed user count (@RoleID) allows it
+-- records the session of a user on a computer for Z001 as SQL Server did: a global temp table
+-- ##<db>_<user no>_<computer> (the stand-in keeps it in schema tempdb while this session lives) holding
+-- its row; @Return 0 when it exists or the licensed user count (@RoleID) allows one more, else 1
 create function usp_userpermissions(p_userid text, p_username text, p_userdeptname text, p_computername text,
   p_computerip text, p_computermac text, p_logintime text, p_roleid integer, inout p_return integer default null)
 language plpgsql as $$
-declare n text;
+declare t text := lower(left('##' || current_database() || '_' || p_userid || '_' || p_computername, 63));
+  n integer := (select count(*) from tempdb.sysobjects where name like '##' || current_database() || '%');
 begin
-  delete from sys_online o where not exists (select 1 from pg_stat_activity a where a.pid = o.c002);
-  if not exists (select 1 from sys_online where c003 = p_userid and c006 = p_computername) then
-    if (select count(*) from sys_online) >= p_roleid then p_return := 1; return; end if;
-    insert into sys_online(c002, c003, c004, c005, c006, c007, c008, c009) values (pg_backend_pid(), p_userid,
-      p_username, p_userdeptname, p_computername, p_computerip, p_computermac, p_logintime)
-      returning '##' || current_database() || '_' || c001 into n;
-    -- the session's global temp table (Z001 lists them): in schema tempdb, owned by this backend (stubs/SqlServer)
-    execute format('create table tempdb.%I as select "User Name", "Department Name", "Computer Name", "Computer IP", '
-      '"Computer MAC", "Login Time" from v_online where name = %1$L', n);
-    perform tsql.own(n);
+  if to_regclass(format('tempdb.%I', t)) is null then
+    if n >= p_roleid then p_return := 1; return; end if;
+    execute format('create table tempdb.%I ("User Name" varchar(100), "Department Name" varchar(50), "Computer Name" '
+      'varchar(50), "Computer IP" varchar(50), "Computer MAC" varchar(50), "Login Time" varchar(19))', t);
+    perform tsql.own(t);
+    execute format('insert into tempdb.%I values ($1, $2, $3, $4, $5, $6)', t)
+      using p_username, p_userdeptname, p_computername, p_computerip, p_computermac, p_logintime;
   end if;
   p_return := 0;
 end $$;

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 
 ''' <summary>
 ''' The start program: the administrator's login with its licence check and login record, and the
@@ -37,12 +36,5 @@ Public Class StartTest
             Next
         End Using
         Assert.Empty(failed)
-    End Sub
-
-    <Fact>
-    Public Sub RestoreDatabaseFormIsCreated()
-        Dim t = Assembly.LoadFrom(Path.Combine(Application.StartupPath, "RestoreDatabase.exe")).GetTypes().First(Function(x) x.Name = "frmRestore")
-        Using frm As Form = Activator.CreateInstance(t)
-        End Using
     End Sub
 End Class

@@ -59,7 +59,7 @@ Public Class C012
                 ' After a successful save the grid returns to read-only.
                 Call fBaseInit()
                 Call fBaseInitToolBar()
-
+                Call fLoadDgvResult()
             End If
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString().Trim
@@ -73,9 +73,9 @@ Public Class C012
                 ' The grid row index is used as the table row index, so grid and table rows must
                 ' stay in the same order. The extra grid row is the blank new-row entry shown
                 ' while adding is allowed.
-                If .Rows.Count - 1 = fDtDgvResult.Rows.Count Then
-                    fDtDgvResult.Rows(e.RowIndex)("c002") = .Item(0, e.RowIndex).Value
-                    fDtDgvResult.Rows(e.RowIndex)("c003") = .Item(1, e.RowIndex).Value
+                If .Rows.Count - 1 = fDtDgvResult.Select().Length Then
+                    fDtDgvResult.Select()(e.RowIndex)("c002") = .Item(0, e.RowIndex).Value
+                    fDtDgvResult.Select()(e.RowIndex)("c003") = .Item(1, e.RowIndex).Value
                 Else
                     ' Values follow c001..c004: 0 for c001, then code, name and the logged-in user
                     ' ID for c004.

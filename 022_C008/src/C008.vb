@@ -20,6 +20,7 @@ Public Class C008
                 Dim dtb As New DataTable
                 Dim fName As String = objDlg.FileName.Trim
                 Dim intI As Integer
+                Dim oTag As Object = tvwResult.Tag
                 dtb = fSysSet.gExecuteDT(fName)
                 For intI = 0 To dtb.Rows.Count - 1
                     If Trim(dtb.Rows(intI).Item(0) & "") <> "" Then
@@ -39,6 +40,7 @@ Public Class C008
                         itm.SubItems.Add(sbInfo.Text.Trim)                    '說明
                     End If
                 Next
+                tvwResult.Tag = oTag
             End If
         Catch ex As Exception
             sbInfo.Text = ex.Message

@@ -148,11 +148,11 @@ Public Class C007
 
         If blnUp = True Then
             ' Example: A,B,C with B at 1 gives B',A,B,C, and after the delete B',A,C.
-            Me.fDtModelProcess.Rows.InsertAt(ldrNewModelProcess, lintI - 1)
+            Me.fDtModelProcess.Rows.InsertAt(ldrNewModelProcess, Me.fDtModelProcess.Rows.IndexOf(Me.fDtModelProcess.Select().TakeWhile(Function(r) r IsNot ldrSelectedModelProcess).Last()))
         Else
             ' The original still sits at lintI, so the copy goes to lintI + 2. Example: A,B,C with
             ' B at 1 gives A,B,C,B', and after the delete A,C,B'.
-            Me.fDtModelProcess.Rows.InsertAt(ldrNewModelProcess, lintI + 2)
+            Me.fDtModelProcess.Rows.InsertAt(ldrNewModelProcess, Me.fDtModelProcess.Rows.IndexOf(Me.fDtModelProcess.Select().SkipWhile(Function(r) r IsNot ldrSelectedModelProcess).ElementAt(1)) + 1)
         End If
 
         ldrSelectedModelProcess.Delete()
@@ -203,6 +203,7 @@ Public Class C007
 
             If fSysSet.gUpdateTable(Me.fDtModelProcess, lstrSQL) Then
                 sbInfo.Text = "OK"
+                fLoadModelProcessList(Val(txtC002.Tag & ""))
             End If
         Catch ex As Exception
             sbInfo.Text = ex.Message.Trim

@@ -147,10 +147,10 @@ Public Class I001
         If blnUp Then
             ' Inserting at vCount-1 puts the copy before the previous row. For A,B,C, moving B up
             ' gives B',A,B,C, and deleting B leaves B',A,C.
-            fDtReWoProcess.Rows.InsertAt(vNewRow, vCount - 1)
+            fDtReWoProcess.Rows.InsertAt(vNewRow, fDtReWoProcess.Rows.IndexOf(fDtReWoProcess.Select().TakeWhile(Function(r) r IsNot vOldRow).Last()))
         Else
             '向下移動
-            fDtReWoProcess.Rows.InsertAt(vNewRow, vCount + 2)
+            fDtReWoProcess.Rows.InsertAt(vNewRow, fDtReWoProcess.Rows.IndexOf(fDtReWoProcess.Select().SkipWhile(Function(r) r IsNot vOldRow).ElementAt(1)) + 1)
         End If
         '刪除舊行
         vOldRow.Delete()

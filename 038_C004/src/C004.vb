@@ -455,8 +455,8 @@ Public Class C004
 
                         ' Assumes grid row e.RowIndex and table row e.RowIndex refer to the same
                         ' rule, so both must keep the same order.
-                        If .Rows.Count - 1 = fDsDgvResult.Tables("isn").Rows.Count Then
-                            fDsDgvResult.Tables("isn").Rows(e.RowIndex)("c003") = .Item(0, e.RowIndex).Value
+                        If .Rows.Count - 1 = fDsDgvResult.Tables("isn").Select().Length Then
+                            fDsDgvResult.Tables("isn").Select()(e.RowIndex)("c003") = .Item(0, e.RowIndex).Value
                         Else
                             fDsDgvResult.Tables("isn").Rows.Add(0, Val(txtC002.Tag & ""), .Item(0, e.RowIndex).Value, "1")
                         End If
@@ -554,8 +554,8 @@ Public Class C004
                         .Item(2, e.RowIndex).Value = fDvBarcode(0)("c004").ToString
 
                         ' Same in-place-or-add rule as the ISN grid, with type "2".
-                        If .Rows.Count - 1 = fDsDgvResult.Tables("tray").Rows.Count Then
-                            fDsDgvResult.Tables("tray").Rows(e.RowIndex)("c003") = .Item(0, e.RowIndex).Value
+                        If .Rows.Count - 1 = fDsDgvResult.Tables("tray").Select().Length Then
+                            fDsDgvResult.Tables("tray").Select()(e.RowIndex)("c003") = .Item(0, e.RowIndex).Value
                         Else
                             fDsDgvResult.Tables("tray").Rows.Add(0, Val(txtC002.Tag & ""), .Item(0, e.RowIndex).Value, "2")
                         End If
@@ -627,8 +627,8 @@ Public Class C004
                         .Item(2, e.RowIndex).Value = fDvBarcode(0)("c004").ToString
 
                         ' Same in-place-or-add rule as the ISN grid, with type "3".
-                        If .Rows.Count - 1 = fDsDgvResult.Tables("pkg").Rows.Count Then
-                            fDsDgvResult.Tables("pkg").Rows(e.RowIndex)("c003") = .Item(0, e.RowIndex).Value
+                        If .Rows.Count - 1 = fDsDgvResult.Tables("pkg").Select().Length Then
+                            fDsDgvResult.Tables("pkg").Select()(e.RowIndex)("c003") = .Item(0, e.RowIndex).Value
                         Else
                             fDsDgvResult.Tables("pkg").Rows.Add(0, Val(txtC002.Tag & ""), .Item(0, e.RowIndex).Value, "3")
                         End If

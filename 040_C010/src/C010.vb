@@ -204,14 +204,14 @@ Public Class C010
             ' While users can add rows, the grid has one extra placeholder row. This equality
             ' therefore means the row already has a data row at the same index, which is updated;
             ' otherwise a new data row is appended.
-            If .Rows.Count - 1 = fDtResult.Rows.Count Then
-                fDtResult.Rows(RowIdx).Item("c003") = .Item(0, RowIdx).Value
-                fDtResult.Rows(RowIdx).Item("c004") = Val(.Item(2, RowIdx).Tag & "")
-                fDtResult.Rows(RowIdx).Item("c005") = .Item(3, RowIdx).Value
-                fDtResult.Rows(RowIdx).Item("c006") = Val(.Item(4, RowIdx).Value & "")
-                fDtResult.Rows(RowIdx).Item("c007") = Val(.Item(6, RowIdx).Tag & "")
-                fDtResult.Rows(RowIdx).Item("c008") = .Item(7, RowIdx).Value
-                fDtResult.Rows(RowIdx).Item("c009") = sysPublic.clsPublic.gUserLoginInfo.UserID
+            If .Rows.Count - 1 = fDtResult.Select().Length Then
+                fDtResult.Select()(RowIdx).Item("c003") = .Item(0, RowIdx).Value
+                fDtResult.Select()(RowIdx).Item("c004") = Val(.Item(2, RowIdx).Tag & "")
+                fDtResult.Select()(RowIdx).Item("c005") = .Item(3, RowIdx).Value
+                fDtResult.Select()(RowIdx).Item("c006") = Val(.Item(4, RowIdx).Value & "")
+                fDtResult.Select()(RowIdx).Item("c007") = Val(.Item(6, RowIdx).Tag & "")
+                fDtResult.Select()(RowIdx).Item("c008") = .Item(7, RowIdx).Value
+                fDtResult.Select()(RowIdx).Item("c009") = sysPublic.clsPublic.gUserLoginInfo.UserID
             Else
                 drData = fDtResult.NewRow
 

@@ -145,9 +145,9 @@ Public Class C011
     ''' </summary>
     Private Sub fAddList(ByVal RowIndex As Integer)
         With dgvResult
-            If (.Rows.Count - 1) = fDtResult.Rows.Count Then
-                fDtResult.Rows(RowIndex).Item("c003") = .Item(0, RowIndex).Value
-                fDtResult.Rows(RowIndex).Item("c004") = Val(.Item(2, RowIndex).Tag & "")
+            If (.Rows.Count - 1) = fDtResult.Select().Length Then
+                fDtResult.Select()(RowIndex).Item("c003") = .Item(0, RowIndex).Value
+                fDtResult.Select()(RowIndex).Item("c004") = Val(.Item(2, RowIndex).Tag & "")
             Else
                 Dim drNew As DataRow = fDtResult.NewRow()
                 drNew.Item("c001") = 0

@@ -411,7 +411,7 @@ Public Class D002
             If iSum <= ((nUDC015.Value - nUDC014.Value) * 3600) Then
                 btnEnd.Enabled = True
             End If
-            If iSum = 0 Then
+            If iSum <= 0 Then
                 TimerEnd.Enabled = False
             End If
         Else

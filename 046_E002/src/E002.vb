@@ -172,6 +172,7 @@ Public Class E002
         btxtC008.Text = "" '保養說明
         lblBegin.Text = "" '本次開始保養時間
         lblEnd.Text = "" '本次計畫結束保養時間
+        lblBegin.Tag = "" : lblEnd.Tag = ""
         btnBegin.Enabled = False
         btnEnd.Enabled = False
     End Sub

@@ -100,10 +100,10 @@ L_END_gGetSoftwareRN:
             ' RegReturn is already 1 here, so an existing row starts from "in use" before the date
             ' checks.
             If dt.Rows.Count = 0 Then
-                ' The trial runs for three months from today. c005 gets only today's two-digit
+                ' The trial runs for three months from today. c005 gets only the use date's two-digit
                 ' day, which later marks the trial as not yet expired.
                 gSoftRegInfo.RegUseDate = Format(DateAdd(DateInterval.Month, 3, Today()), "yyyy-MM-dd")
-                gSoftRegInfo.RegReWriteUseDate = Format(Now(), "dd")
+                gSoftRegInfo.RegReWriteUseDate = gSoftRegInfo.RegUseDate.Substring(8, 2)
                 result = True
                 GoTo L_END_fsoftfirstRun
             Else

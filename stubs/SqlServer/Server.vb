@@ -10,6 +10,13 @@
 ' datediff(), conv(), text + text, text = int, bit = 1, ...) gets them (the role needs CREATE on the database, e.g. as
 ' its owner), and "tsql" is appended to the session's search_path. The T-SQL is rewritten token by token (TSql.vb);
 ' parameters travel as untyped literals, so PostgreSQL converts them as it converts quoted literals; LIKE is ILIKE.
+' Server level: each session has its own PostgreSQL backend (no pooling), whose pid is its spid (@@SPID, KILL,
+' master..sysprocesses); master..sysdatabases lists the databases (dbid = oid, db_id()); db..sysfiles gives made-up
+' .mdf/.ldf paths; CREATE DATABASE makes a database owned by the login (the role needs CREATEDB). A backup file is a
+' pg_dump custom-format archive (pg_dump -Fc): RESTORE FILELISTONLY reads it with pg_restore -l; RESTORE DATABASE drops
+' the database when it exists (it must be unused), creates it and loads the archive with pg_restore. Global ##tables are
+' tables of schema tempdb owned by the creating backend (tsql.own), dropped when that session ends; tempdb.dbo.sysobjects
+' lists them. sp_configure and RECONFIGURE are accepted and do nothing.
 '
 ' Convention for the database (database/*.sql), so that stored-procedure calls find their PostgreSQL counterpart:
 '   * A T-SQL procedure  usp_X @a, @b OUTPUT  is a PostgreSQL FUNCTION  usp_x(p_a type, INOUT p_b type)
@@ -76,7 +83,7 @@ Public Class Session
     Const DONE As Byte = &HFD, DONEPROC As Byte = &HFE, DONEINPROC As Byte = &HFF
     Shared ReadOnly Collation As Byte() = {&H4, &H4, &HD0, &H0, &H0} ' LCID 0x0404 (Chinese_Taiwan_Stroke_CI_AS), code page 950
     Private ReadOnly cli As TcpClient, ns As NetworkStream, spid As Integer
-    Private pg As NpgsqlConnection, db As String, user As String
+    Private pg As NpgsqlConnection, db As String, user As String, pwd As String
     Private pktSize As Integer = 4096
     Private fmtOnly, noBrowse, noCount, inTran As Boolean
     Private lastCount As Long
@@ -220,11 +227,13 @@ Public Class Session
                 Else
                     Flush()
                 End If
+                If pg.State <> Data.ConnectionState.Open Then Exit For ' the backend is gone (KILL): so is the session
             Next
         Catch ex As Exception
             If TraceOn Then Console.Error.WriteLine("session " & spid & ": " & ex.Message)
         Finally
             q.Add(Nothing)
+            Try : Call New NpgsqlCommand("select from tsql.temps(pg_backend_pid())", pg).ExecuteNonQuery() : Catch : End Try ' its ##tables go
             Try : pg?.Dispose() : Catch : End Try
             cli.Close()
         End Try
@@ -253,7 +262,7 @@ Public Class Session
         pktSize = Math.Max(512, Math.Min(32767, BitConverter.ToInt32(d, 8)))
         user = f(40) : db = f(68)
         Dim pb = d.Skip(BitConverter.ToUInt16(d, 44)).Take(BitConverter.ToUInt16(d, 46) * 2).Select(Function(b) CByte((((b Xor &HA5) << 4) And &HF0) Or ((b Xor &HA5) >> 4))).ToArray()
-        Dim pwd = Encoding.Unicode.GetString(pb)
+        pwd = Encoding.Unicode.GetString(pb)
         If db = "" Then db = user
         If (d(25) And &H80) <> 0 OrElse user = "" Then
             Msg(18452, 14, "Login failed. Windows (trusted/SSPI) logins are not supported by the SQL Server stand-in over PostgreSQL; use SQL Server authentication (Trusted_Connection=no;uid=...;pwd=...).")
@@ -261,7 +270,7 @@ Public Class Session
         End If
         Try
             Dim cs As New NpgsqlConnectionStringBuilder With {.Host = PgHost, .Port = PgPort, .Username = user, .Password = pwd, .Database = db,
-                .CommandTimeout = 0, .Enlist = False, .ApplicationName = "SqlServer stand-in"}
+                .CommandTimeout = 0, .Enlist = False, .Pooling = False, .IncludeErrorDetail = True, .ApplicationName = "SqlServer stand-in"}
             pg = New NpgsqlConnection(cs.ConnectionString)
             pg.Open()
             Setup()
@@ -350,9 +359,12 @@ Public Class Session
                         Dim vals = s.Pars.Select(Function(k) prms(k)).ToList()
                         Dim args = s.ExecArgs.Where(Function(a) a.Value IsNot Nothing).Select(Function(a) New Object() {a.Key, a.Value, Nothing}).ToList()
                         CallProc(s.ExecName, args, vals, Nothing)
+                    Case "none"
+                    Case "restore" : Restore(s, inProc)
                     Case Else
                         If s.Kind = "tran" Then inTran = (s.Sql = "BEGIN")
                         Exec(s, s.Pars.Select(Function(k) prms(k)).ToList(), inProc)
+                        If s.Temp IsNot Nothing Then Call New NpgsqlCommand("select tsql.own('" & s.Temp.Replace("'", "''") & "')", pg).ExecuteNonQuery()
                 End Select
             Catch ex As Exception
                 buf.SetLength(mark) ' drop a half-written result
@@ -379,6 +391,7 @@ Public Class Session
                 Case "22P02", "22007", "22008" : n = 245
                 Case "22012" : n = 8134
                 Case "22001" : n = 8152
+                Case "55006" : n = 3101
             End Select
             Msg(n, 16, pe.MessageText & If(pe.Detail IsNot Nothing, " " & pe.Detail, ""))
             If inTran AndAlso pg.FullState = Data.ConnectionState.Open Then
@@ -392,6 +405,34 @@ Public Class Session
             Msg(If(te IsNot Nothing, te.Number, 50000), 16, ex.Message)
         End If
     End Sub
+
+    ' RESTORE FILELISTONLY lists the archive's database files; RESTORE DATABASE (re)creates the database and loads it.
+    Sub Restore(s As Stmt, inProc As Boolean)
+        Dim f = s.Disk.Replace("\"c, "/"c)
+        If Not File.Exists(f) Then Throw New TSqlError(3201, "Cannot open backup device '" & s.Disk & "'. Operating system error 2(The system cannot find the file specified.).")
+        Dim src = Text.RegularExpressions.Regex.Match(Tool(3241, "pg_restore", "-l", f), "dbname: (.*)").Groups(1).Value.Trim
+        If s.ExecName Is Nothing Then
+            Exec(New Stmt With {.Sql = "select name ""LogicalName"", filename ""PhysicalName"", type ""Type"", fileid ""FileId"" from tsql.sysfiles($1)"}, {New Prm With {.Value = src}}.ToList, inProc)
+            Return
+        End If
+        For Each sql In {"drop database if exists ", "create database "}
+            Call New NpgsqlCommand(sql & TSql.QuoteId(s.ExecName), pg).ExecuteNonQuery()
+        Next
+        Tool(3013, "pg_restore", "--no-owner", "--no-privileges", "--exit-on-error", "-h", PgHost, "-p", PgPort.ToString, "-U", user, "-d", s.ExecName, f)
+    End Sub
+
+    ' Runs a PostgreSQL client program as the login; a failure is SQL Server error num with the program's message.
+    Function Tool(num As Integer, ParamArray a() As String) As String
+        Dim psi As New ProcessStartInfo(a(0)) With {.RedirectStandardOutput = True, .RedirectStandardError = True}
+        For Each x In a.Skip(1) : psi.ArgumentList.Add(x) : Next
+        psi.Environment("PGPASSWORD") = pwd
+        Using p = Process.Start(psi)
+            Dim e = p.StandardError.ReadToEndAsync(), o = p.StandardOutput.ReadToEnd()
+            p.WaitForExit()
+            If p.ExitCode <> 0 Then Throw New TSqlError(num, e.Result.Trim)
+            Return o
+        End Using
+    End Function
 
     Shared Function TextOf(v As Object) As String
         Select Case True

@@ -31,7 +31,7 @@ Public Class Stmt
     Public Sql As String, Verb As String = ""
     Public Pars As New List(Of Integer)    ' $n -> index into the caller's parameters
     Public Names As New Dictionary(Of String, String) ' lower-case name -> spelling in the query
-    Public SetOpt As String, SetOn As Boolean
+    Public SetOpt As String, SetOn As Boolean, Temp As String, Disk As String ' Temp: a ##table it creates; Disk: RESTORE's file
     Public ExecName As String, ExecArgs As New List(Of KeyValuePair(Of String, String)) ' (name or Nothing, SQL expr)
 End Class
 
@@ -128,7 +128,7 @@ Public Class TSql
     Shared Function Starts(toks As List(Of Tok), i As Integer, cur As List(Of Tok)) As Boolean
         Dim t = toks(i), prev = toks(i - 1), nx = If(i + 1 < toks.Count, toks(i + 1), New Tok(TK.Op, ""))
         Select Case t.T.ToUpperInvariant
-            Case "EXEC", "EXECUTE", "DECLARE", "COMMIT", "ROLLBACK", "PRINT", "RESTORE", "TRUNCATE", "USE", "INSERT", "UPDATE", "DELETE"
+            Case "EXEC", "EXECUTE", "DECLARE", "COMMIT", "ROLLBACK", "PRINT", "RESTORE", "RECONFIGURE", "KILL", "TRUNCATE", "USE", "INSERT", "UPDATE", "DELETE"
                 Return True
             Case "BEGIN"
                 Return nx.Is_("TRAN", "TRANSACTION")
@@ -157,6 +157,16 @@ Public Class TSql
         Dim x As New TSql(toks, paramIndex) With {.RowCount = rowCount}
         Dim s = x.st, t0 = toks(0)
         s.Verb = t0.T.ToUpperInvariant
+        Select Case s.Verb
+            Case "RECONFIGURE" : s.Kind = "none" : Return s
+            Case "KILL" : s.Sql = "CALL tsql.kill(" & x.Run(1, toks.Count) & ")" : Return s
+            Case "RESTORE" ' FILELISTONLY | DATABASE db, FROM DISK = 'file'; the WITH options are not needed over PostgreSQL
+                s.Kind = "restore" : s.Disk = toks.SkipWhile(Function(z) Not z.Is_("DISK")).First(Function(z) z.K = TK.Str).T
+                If toks(1).Is_("DATABASE") Then s.ExecName = toks(2).T
+                Return s
+            Case "CREATE" ' CREATE DATABASE db ON (...) LOG ON (...): PostgreSQL places the files
+                If toks(1).Is_("DATABASE") Then s.Sql = "CREATE DATABASE " & QuoteId(toks(2).T) : Return s
+        End Select
         If t0.Is_("SET") AndAlso toks.Count >= 2 AndAlso toks(1).K = TK.Word Then
             s.Kind = "set" : s.SetOpt = toks(1).T.ToUpperInvariant
             s.SetOn = toks.Count > 2 AndAlso (toks(toks.Count - 1).Is_("ON") OrElse toks(toks.Count - 1).T <> "0" AndAlso toks(toks.Count - 1).K = TK.Num)
@@ -176,6 +186,8 @@ Public Class TSql
             pre = "INSERT INTO " : toks.RemoveAt(0)
         End If
         s.Sql = pre & x.Run(0, toks.Count)
+        Dim k = toks.FindIndex(Function(z) z.T.StartsWith("##"))
+        If k > 0 AndAlso toks(k - 1).Is_("TABLE", "INTO") AndAlso t0.Is_("CREATE", "SELECT") Then s.Temp = toks(k).T.ToLowerInvariant
         Return s
     End Function
 
@@ -287,7 +299,10 @@ Public Class TSql
                     End If
                     prevEnd = True
                 Case TK.QName, TK.Word
-                    ' db..name and dbo.name prefixes go
+                    ' db..sysfiles is tsql.sysfiles('db'); db..name and dbo.name prefixes go; ##name is tempdb."##name"
+                    If nx.IsOp(".") AndAlso i + 3 < b AndAlso tx(i + 2).IsOp(".") AndAlso tx(i + 3).T.ToLowerInvariant = "sysfiles" Then
+                        o.Add("tsql.sysfiles('" & t.T.Replace("'", "''") & "')") : i += 4 : prevEnd = True : Continue While
+                    End If
                     If nx.IsOp(".") AndAlso i + 2 < b AndAlso (tx(i + 2).IsOp(".") OrElse t.T.ToLowerInvariant = "dbo") Then
                         i += If(tx(i + 2).IsOp("."), 3, 2) : Continue While
                     End If
@@ -351,7 +366,7 @@ Public Class TSql
                                     i = j + 1 : prevEnd = True : Continue While
                                 End If
                                 o.Add(u.ToLowerInvariant)
-                            Case Else : o.Add(Ident(t.T))
+                            Case Else : o.Add(Tbl(i))
                         End Select
                         prevEnd = False
                     Else
@@ -360,7 +375,7 @@ Public Class TSql
                         If inOrder AndAlso aliases.ContainsKey(l) AndAlso Not nx.IsOp(".") AndAlso Not (i > a AndAlso tx(i - 1).IsOp(".")) Then
                             o.Add(aliases(l))
                         Else
-                            o.Add(Ident(t.T))
+                            o.Add(Tbl(i))
                         End If
                         prevEnd = True
                     End If
@@ -370,6 +385,10 @@ Public Class TSql
         Dim r = String.Join(" ", o)
         If limit IsNot Nothing Then r &= " LIMIT " & limit
         Return r
+    End Function
+
+    Function Tbl(i As Integer) As String ' a name; ##name is a table of schema tempdb
+        Return If(tx(i).T.StartsWith("##") AndAlso Not (i > 0 AndAlso tx(i - 1).IsOp(".")), "tempdb.", "") & Ident(tx(i).T)
     End Function
 
     Sub AddAlias(o As List(Of String), name As String, afterAs As Boolean)

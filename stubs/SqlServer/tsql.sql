@@ -7,7 +7,7 @@ DO $$
 DECLARE r record;
 BEGIN
   FOR r IN SELECT 'OPERATOR ' || o.oid::regoperator AS n FROM pg_operator o WHERE o.oprnamespace = 'tsql'::regnamespace
-      UNION ALL SELECT 'FUNCTION ' || p.oid::regprocedure FROM pg_proc p WHERE p.pronamespace = 'tsql'::regnamespace LOOP
+      UNION ALL SELECT 'ROUTINE ' || p.oid::regprocedure FROM pg_proc p WHERE p.pronamespace = 'tsql'::regnamespace LOOP
     BEGIN
       EXECUTE 'DROP ' || r.n;
     EXCEPTION WHEN dependent_objects_still_exist THEN NULL;
@@ -17,6 +17,34 @@ END$$;
 CREATE OR REPLACE FUNCTION tsql.getdate() RETURNS timestamp LANGUAGE sql STABLE AS 'SELECT localtimestamp(3)';
 CREATE OR REPLACE FUNCTION tsql.getutcdate() RETURNS timestamp LANGUAGE sql STABLE AS $$SELECT (now() AT TIME ZONE 'utc')::timestamp(3)$$;
 CREATE OR REPLACE FUNCTION tsql.db_name() RETURNS text LANGUAGE sql STABLE AS 'SELECT current_database()::text';
+-- server catalog (master..sysdatabases, sysprocesses, <db>..sysfiles) and KILL; spids are backend pids, dbids oids
+CREATE OR REPLACE FUNCTION tsql.db_id(text DEFAULT current_database()) RETURNS int LANGUAGE sql STABLE AS 'SELECT oid::int FROM pg_database WHERE datname = $1';
+CREATE OR REPLACE VIEW tsql.sysdatabases AS SELECT datname::text AS name, oid::int AS dbid FROM pg_database WHERE NOT datistemplate;
+CREATE OR REPLACE VIEW tsql.sysprocesses AS SELECT pid AS spid, datid::int AS dbid, usename::text AS loginame, state AS status
+  FROM pg_stat_activity WHERE backend_type = 'client backend';
+CREATE OR REPLACE FUNCTION tsql.sysfiles(text) RETURNS TABLE(fileid int, name text, filename text, type text) LANGUAGE sql IMMUTABLE AS $$
+  SELECT f, $1 || s, '/var/lib/postgresql/data/' || $1 || s || e, t FROM (VALUES (1, '', '.mdf', 'D'), (2, '_log', '.ldf', 'L')) v(f, s, e, t)$$;
+CREATE OR REPLACE PROCEDURE tsql.kill(int) LANGUAGE plpgsql AS $$
+BEGIN
+  IF $1 = pg_backend_pid() THEN RAISE EXCEPTION 'Cannot use KILL to kill your own process.'; END IF;
+  IF NOT pg_terminate_backend($1) THEN RAISE EXCEPTION 'Process ID % is not an active process ID.', $1; END IF;
+END$$;
+CREATE OR REPLACE FUNCTION tsql.sp_configure(p_configname text DEFAULT NULL, p_configvalue int DEFAULT NULL) RETURNS int LANGUAGE sql AS 'SELECT 0';
+-- global ##temp tables: tables of schema tempdb, owned by the backend whose pid is their comment (tsql.own);
+-- tsql.temps(pid) drops those whose backend is gone (or is pid) and lists the others (tempdb.sysobjects)
+CREATE SCHEMA IF NOT EXISTS tempdb;
+CREATE OR REPLACE FUNCTION tsql.own(text) RETURNS void LANGUAGE plpgsql AS
+  $$BEGIN EXECUTE format('COMMENT ON TABLE tempdb.%I IS %L', $1, pg_backend_pid()); END$$;
+CREATE OR REPLACE FUNCTION tsql.temps(int DEFAULT 0) RETURNS TABLE(name text, id int) LANGUAGE plpgsql AS $$
+DECLARE t regclass;
+BEGIN
+  FOR t IN SELECT c.oid FROM pg_class c WHERE c.relnamespace = 'tempdb'::regnamespace AND c.relkind = 'r' AND
+      obj_description(c.oid, 'pg_class') NOT IN (SELECT a.pid::text FROM pg_stat_activity a WHERE a.pid <> $1) LOOP
+    BEGIN EXECUTE 'DROP TABLE ' || t; EXCEPTION WHEN others THEN NULL; END;
+  END LOOP;
+  RETURN QUERY SELECT c.relname::text, c.oid::int FROM pg_class c WHERE c.relnamespace = 'tempdb'::regnamespace AND c.relkind = 'r';
+END$$;
+CREATE OR REPLACE VIEW tempdb.sysobjects AS SELECT name, id, 'U'::text AS xtype, 'U'::text AS type FROM tsql.temps();
 CREATE OR REPLACE FUNCTION tsql.len(text) RETURNS int LANGUAGE sql IMMUTABLE AS $$SELECT length(rtrim($1, ' '))$$;
 CREATE OR REPLACE FUNCTION tsql.charindex(text, text, int DEFAULT 1) RETURNS int LANGUAGE sql IMMUTABLE AS
   'SELECT CASE WHEN strpos(substr($2, greatest($3, 1)), $1) = 0 THEN 0 ELSE strpos(substr($2, greatest($3, 1)), $1) + greatest($3, 1) - 1 END';
