@@ -42,17 +42,18 @@ Public Class ServerLevelTest
     Public Sub RestoreDatabase_RestoresABackupIntoANewDatabase()
         Start.Login()
         Dim main = SystemTest.Value("select db_name()"), bak = Path.Combine(Application.StartupPath, "dbback", "srv.bak")
-        For Each d In {"srv_src", "srv_dst"}
+        Dim src = main & "_src", dst = main & "_dst"
+        For Each d In {src, dst}
             If SystemTest.Value("select name from master..sysdatabases where name='" & d & "'") <> "" Then Sql(main, "drop database " & d)
         Next
-        Sql(main, "create database [srv_src] on(name=[srv_src],filename='/tmp/srv_src.mdf') log on(name=[srv_src_log],filename='/tmp/srv_src_log.ldf')")
-        Sql("srv_src", "create table t(c001 varchar(10))", "insert into t values('restored')")
+        Sql(main, "create database [" & src & "] on(name=[" & src & "],filename='/tmp/" & src & ".mdf') log on(name=[" & src & "_log],filename='/tmp/" & src & "_log.ldf')")
+        Sql(src, "create table t(c001 varchar(10))", "insert into t values('restored')")
         Directory.CreateDirectory(Path.GetDirectoryName(bak))
-        Dim psi As New ProcessStartInfo("pg_dump", "-Fc -h 127.0.0.1 -U mes -f " & bak & " srv_src") With {.UseShellExecute = False}
+        Dim psi As New ProcessStartInfo("pg_dump", "-Fc -h 127.0.0.1 -U mes -f " & bak & " " & src) With {.UseShellExecute = False}
         psi.EnvironmentVariables("PGPASSWORD") = "mes"
         Process.Start(psi).WaitForExit()
-        Assert.Equal({"OK", "OK", "OK", "OK", "OK", "OK"}, Restore("srv_dst", ""))
-        Using c = Cnn("srv_dst")
+        Assert.Equal({"OK", "OK", "OK", "OK", "OK", "OK"}, Restore(dst, ""))
+        Using c = Cnn(dst)
             Assert.Equal("restored", New SqlCommand("select c001 from t", c).ExecuteScalar())
         End Using
     End Sub
