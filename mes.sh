@@ -33,12 +33,24 @@ db() {  # PostgreSQL, the MES database from database/, and the SQL Server stand-
   fi
 }
 
-test() {
+test() {  # each test class in its own Mono process: libgdiplus now and then aborts on a font, and costs one retry
   build; db
   cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* bin/
-  xvfb-run -a mono bin/xunit.console.exe bin/MES.Tests.dll -noappdomain -parallel none -noshadow "$@" | tee bin/test.log
+  local filters=("$@")
+  [ $# -gt 0 ] || filters=($(sed -n 's/^Public Class \(\w*Test\)\r\?$/-class MES.Tests.\1/p' tests/*.vb))
+  : > bin/test.log
+  for ((i = 0; i < ${#filters[@]}; i += 2)); do
+    for try in 1 2; do
+      xvfb-run -a timeout -s KILL 600 mono bin/xunit.console.exe bin/MES.Tests.dll -noappdomain -parallel none -noshadow \
+        "${filters[@]:i:2}" > bin/run.log 2>&1 || true
+      grep -q 'Total:' bin/run.log && break
+    done
+    cat bin/run.log >> bin/test.log
+    grep -E '\[FAIL\]|Total:' bin/run.log || echo "   ${filters[*]:i:2}: no result"
+  done
+  grep -vE '^\s+at |System error 53|network path' bin/test.log | grep -A6 '\[FAIL\]' || true
   sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' bin/test.log |
-    awk '{t+=$1; f+=$2+$3; s+=$4} END {printf "%d passed, %d failed, %d skipped\n", t-f-s, f, s; exit (f>0)}'
+    awk -v n=$((${#filters[@]} / 2)) '{t+=$1; f+=$2+$3; s+=$4; r++} END {f+=n-r; printf "%d passed, %d failed, %d skipped\n", t-f-s+n-r, f, s; exit (f>0)}'
 }
 
 start()   { build; db; mono bin/MES.exe; }

@@ -14,8 +14,8 @@ create function m_partner(code text, cat text) returns integer language sql as
 create function m_model(code text) returns integer language sql as $$ select c001 from tbl019 where c002 = code $$;
 
 ---------------------------------------------------------------- views
-create view v_t23 as select b.c001, a.c002 c002_no, a.c002 || ' ' || coalesce(a.c003, '') c002_name,
-  b.c003, b.c004, b.c005, b.c006, b.c007 from tbl020 a left join tbl023 b on b.c002 = a.c002;
+create view v_t23 as select b.c001, a.c001::text c002_no, a.c002 || ' ' || coalesce(a.c003, '') c002_name,
+  b.c003, b.c004, b.c005, b.c006, b.c007 from tbl020 a left join tbl023 b on b.c002 = a.c001::text;
 create view v_t25 as select a.*, m.c002 c002_no, m.c003 c002_name, m.c004 c002_cusname
   from tbl025 a left join tbl019 m on m.c001 = a.c002;
 create view v_t28 as select a.*, m.c002 c003_no, m.c003 c003_name, m.c004 c003_cusname, m.c008 c003_remark
@@ -131,7 +131,6 @@ begin
   if oc is null then p_return := '資料不存在!'; return; end if;
   update tbl020 set c002 = p_c002, c003 = p_c003, c004 = p_c004, c005 = p_c005, c006 = p_c006, c007 = p_c007,
     c008 = p_c008, c009 = p_c009, c010 = p_c010, c011 = p_c011, c012 = p_c012 where c001 = p_c001;
-  update tbl023 set c002 = p_c002 where c002 = oc;
   p_return := 'OK';
 end $$;
 -- also removes the route's bad codes and its place in every flow
@@ -139,28 +138,34 @@ create function usp_deletetbl020(p_c002 text, inout p_return text default null) 
 declare id integer := (select c001 from tbl020 where c002 = p_c002);
 begin
   if id is null then p_return := '編號[' || p_c002 || ']不存在!'; return; end if;
-  delete from tbl023 where c002 = p_c002;
+  delete from tbl023 where c002 = id::text;
   delete from tbl021 where c003 = id;
   delete from tbl020 where c001 = id;
   p_return := 'OK';
 end $$;
 
 ---------------------------------------------------------------- C008 bad codes (codes are unique over all routes)
+-- the route given by its id (the screen's tree key) or by its code (an import sheet), as the id text tbl023.c002 holds
+create function m_route(r text) returns text language sql as
+  $$ select coalesce((select c001 from tbl020 where c001::text = r), (select c001 from tbl020 where c002 = r))::text $$;
 create function usp_inserttbl023(p_c002 text, p_c003 text, p_c004 text, p_c005 text, p_c006 text, p_c007 integer,
   inout p_c001 integer default null, inout p_return text default null) language plpgsql as $$
+declare r text := m_route(p_c002);
 begin
-  if not exists(select 1 from tbl020 where c002 = p_c002) then p_return := '工藝別[' || p_c002 || ']不存在!'; return; end if;
+  if r is null then p_return := '工藝別[' || p_c002 || ']不存在!'; return; end if;
   if exists(select 1 from tbl023 where c003 = p_c003) then p_return := '編號[' || p_c003 || ']已存在!'; return; end if;
-  insert into tbl023(c002, c003, c004, c005, c006, c007) values (p_c002, p_c003, p_c004, p_c005, p_c006, p_c007)
+  insert into tbl023(c002, c003, c004, c005, c006, c007) values (r, p_c003, p_c004, p_c005, p_c006, p_c007)
     returning c001 into p_c001;
   p_return := 'OK';
 end $$;
 create function usp_updatetbl023(p_c001 integer, p_c002 text, p_c003 text, p_c004 text, p_c005 text, p_c006 text,
   p_c007 integer, inout p_return text default null) language plpgsql as $$
+declare r text := m_route(p_c002);
 begin
+  if r is null then p_return := '工藝別[' || p_c002 || ']不存在!'; return; end if;
   if exists(select 1 from tbl023 where c003 = p_c003 and c001 <> p_c001) then
     p_return := '編號[' || p_c003 || ']已存在!'; return; end if;
-  update tbl023 set c002 = p_c002, c003 = p_c003, c004 = p_c004, c005 = p_c005, c006 = p_c006, c007 = p_c007
+  update tbl023 set c002 = r, c003 = p_c003, c004 = p_c004, c005 = p_c005, c006 = p_c006, c007 = p_c007
     where c001 = p_c001;
   p_return := case when found then 'OK' else '資料不存在!' end;
 end $$;

@@ -1,7 +1,7 @@
 -- Queries (L001-L009): the views and table functions the query screens read, over the shop floor's records.
 -- Codes and names as the screens show them; times are the tables' 'yyyy-MM-dd HH:mm:ss' text.
 
--- postings with the customer of their work order; those with a paste, stencil or squeegee (L001)
+-- postings made with a paste, stencil or squeegee, with their work order's customer (L001)
 create view v_tinsteelscraper as select p.tinno, p.steelno, p.scraperno, p.barcode, p.machinelineno, p.machinelinename,
   p.machineno, p.machinename, p.wono, w.c003_no wocustomerno, w.c003_name wocustomername, p.womodelno, p.username, p.barcodetime
   from v_t42 p left join v_t39 w on w.c002 = p.wono where coalesce(p.tinno, p.steelno, p.scraperno) is not null;

@@ -1,11 +1,16 @@
 ''' <summary>Posting at a station (H001, H002/H003), packing (H014, H015) and shipping (K002).</summary>
 Public Class ShopFloorPostTest
     Inherits ShopFloor
-    ''' <summary>H001 posts a checked barcode OK and another NG with a bad code (the repair's defect); counters and lists follow.</summary>
+    ''' <summary>
+    ''' H001 posts a checked barcode OK and another NG with a bad code (the repair's defect); counters and lists follow.
+    ''' A bad code bound to a route is taken only at that route.
+    ''' </summary>
     <Fact>
     Public Sub H001_PostsOkAndNgWithBadCodes()
         Plant("HA", "0101", "0101")
-        Exec("insert into tbl023(c002,c003,c004,c006) values('HA1','HAE1','短路','0')")
+        ' Bad codes bound to a route, saved as C008 does: its import gives the route's code, its tree the route's id.
+        Proc("usp_InsertTbl023", "@c002", "HA1", "@c003", "HAE2", "@c004", "開路", "@c005", "", "@c006", "1", "@c007", 1)
+        Proc("usp_InsertTbl023", "@c002", CStr(Rt("HA2")), "@c003", "HAE3", "@c004", "錯件", "@c005", "", "@c006", "1", "@c007", 1)
         Bind("H001", "HA1")
         Dim f = Show("H001")
         Enter(f, "txtC002", "HA0001")
@@ -13,11 +18,13 @@ Public Class ShopFloorPostTest
         Assert.Equal("OK", Text(f, "lblC002State"))
         Enter(f, "txtC002", "HA0002")
         Click(f, "btnNG")
-        Enter(f, "txtC003", "HAE1")
+        Enter(f, "txtC003", "HAE3")
+        Assert.Equal("不良代碼[HAE3]不屬於工藝別[HA1 HA1n]!", Info(f))
+        Enter(f, "txtC003", "HAE2")
         Click(f, "btnSave")
         Assert.Equal("NG", Text(f, "lblC002State"))
         Assert.Equal({"2", "1", "1"}, {Text(f, "txtISNCount"), Text(f, "txtISNOK"), Text(f, "txtISNNG")})
-        Assert.Equal("HAE1", Q("select BadCode from v_t44 where Barcode='HA0002'"))
+        Assert.Equal("HAE2", Q("select BadCode from v_t44 where Barcode='HA0002'"))
         Assert.Contains("過帳明細信息查詢", Click(f, "btnFindNG"))
         Assert.Equal("1", Q($"select count(*) from v_t42 where machineid={St("HA1")} and BarcodeState='NG'"))
         f.Close()

@@ -238,7 +238,7 @@ Public Class L009
             Me.Cursor = Cursors.WaitCursor
             sbInfo.Text = ""
             If Not fBlnFind() Then Exit Try
-            fSysSet.gShowFormsDataList(btnUpList.Text.Trim & "信息查詢", fGetUpLoadBarcodeSQL())
+            fSysSet.gShowFormsDataList(btnBarcode.Text.Trim & "信息查詢", fGetUpLoadBarcodeSQL())
         Catch ex As Exception
             sbInfo.Text = ex.Message
         Finally

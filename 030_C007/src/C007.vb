@@ -150,7 +150,7 @@ Public Class C007
             ' Example: A,B,C with B at 1 gives B',A,B,C, and after the delete B',A,C.
             Me.fDtModelProcess.Rows.InsertAt(ldrNewModelProcess, Me.fDtModelProcess.Rows.IndexOf(Me.fDtModelProcess.Select().TakeWhile(Function(r) r IsNot ldrSelectedModelProcess).Last()))
         Else
-            ' The original still sits at lintI, so the copy goes to lintI + 2. Example: A,B,C with
+            ' The copy goes after the next row that is not Deleted. Example: A,B,C with
             ' B at 1 gives A,B,C,B', and after the delete A,C,B'.
             Me.fDtModelProcess.Rows.InsertAt(ldrNewModelProcess, Me.fDtModelProcess.Rows.IndexOf(Me.fDtModelProcess.Select().SkipWhile(Function(r) r IsNot ldrSelectedModelProcess).ElementAt(1)) + 1)
         End If

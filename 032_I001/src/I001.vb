@@ -145,7 +145,7 @@ Public Class I001
         vNewRow.ItemArray = vOldRow.ItemArray
         '向上移動
         If blnUp Then
-            ' Inserting at vCount-1 puts the copy before the previous row. For A,B,C, moving B up
+            ' The copy goes before the previous row that is not Deleted. For A,B,C, moving B up
             ' gives B',A,B,C, and deleting B leaves B',A,C.
             fDtReWoProcess.Rows.InsertAt(vNewRow, fDtReWoProcess.Rows.IndexOf(fDtReWoProcess.Select().TakeWhile(Function(r) r IsNot vOldRow).Last()))
         Else
