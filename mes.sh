@@ -21,20 +21,21 @@ build() {
   if [ -d rpt ]; then cp rpt/*.xls bin/rpt/; fi
 }
 
-db() {  # PostgreSQL, the MES database from database/, and the SQL Server stand-in on 127.0.0.1
+db() {  # PostgreSQL, the MES database from database/ (anew with "fresh", else only when missing), the stand-in
   pg_ctlcluster 15 main start 2>/dev/null || true
   su postgres -c "psql -qc \"do \\\$\\\$ begin if not exists (select from pg_roles where rolname='$PGUSER_MES') then create role $PGUSER_MES login password '$PGPASS_MES' createdb; end if; alter role $PGUSER_MES createdb; end \\\$\\\$\""
-  su postgres -c "dropdb --if-exists -f $PGDB && createdb -E UTF8 -T template0 -O $PGUSER_MES $PGDB"
-  for f in database/*.sql; do [ -e "$f" ] && PGPASSWORD=$PGPASS_MES psql -q -v ON_ERROR_STOP=1 -h 127.0.0.1 -U $PGUSER_MES -d $PGDB -f "$f"; done
-  [ -d stubs/SqlServer ] || return 0
+  if [ "${1:-}" = fresh ] || ! su postgres -c "psql -lqt" | cut -d'|' -f1 | grep -qw "$PGDB"; then
+    su postgres -c "dropdb --if-exists -f $PGDB && createdb -E UTF8 -T template0 -O $PGUSER_MES $PGDB"
+    for f in database/*.sql; do PGPASSWORD=$PGPASS_MES psql -q -v ON_ERROR_STOP=1 -h 127.0.0.1 -U $PGUSER_MES -d $PGDB -f "$f"; done
+  fi
   if ! (echo > /dev/tcp/127.0.0.1/$SQLSERVER_PORT) 2>/dev/null; then
-    nohup dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll $SQLSERVER_PORT > bin/sqlserver.log 2>&1 &
+    setsid nohup dotnet stubs/SqlServer/bin/Debug/net10.0/SqlServer.dll $SQLSERVER_PORT > bin/sqlserver.log 2>&1 &
     for i in $(seq 50); do (echo > /dev/tcp/127.0.0.1/$SQLSERVER_PORT) 2>/dev/null && break; sleep 0.2; done
   fi
 }
 
 test() {  # each test class in its own Mono process: libgdiplus now and then aborts on a font, and costs one retry
-  build; db
+  build; db fresh
   cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* bin/
   local filters=("$@")
   [ $# -gt 0 ] || filters=($(sed -n 's/^Public Class \(\w*Test\)\r\?$/-class MES.Tests.\1/p' tests/*.vb))

@@ -22,4 +22,23 @@ Public Class ExcelTest
             IO.File.Delete(file)
         End Using
     End Sub
+
+    ''' <summary>A list exported by sysPublic leaves out its last hideLstCol columns; an empty list gives its message and no file.</summary>
+    <Fact>
+    Public Sub ListExportLeavesOutHiddenColumns()
+        Dim lv As New ListView With {.View = View.Details}
+        lv.Columns.Add("編號") : lv.Columns.Add("名稱") : lv.Columns.Add("c001")
+        Using frm As New Form
+            frm.Controls.Add(lv) : frm.Show()
+            Assert.Equal({"沒有數據資料!"}, Ui.Run(Sub() Call New clsPublic().gExportDataListViewToExcel(lv, 1)))
+            lv.Items.Add(New ListViewItem({"A01", "一號", "7"}))
+            Dim before = Directory.GetFiles(Application.StartupPath, "Exp*.xls")
+            Ui.Run(Sub() Call New clsPublic().gExportDataListViewToExcel(lv, 1))
+            Dim file = Directory.GetFiles(Application.StartupPath, "Exp*.xls").Except(before).Single()
+            Dim sheet As Excel.Worksheet = New Excel.Application().Workbooks.Open(file).Worksheets("Export")
+            Assert.Equal({"編號", "名稱", "", "A01", "一號", ""},
+                         From r In {1, 2} From c In {1, 2, 3} Select v = (sheet.Cells(r, c).Value & "").ToString())
+            IO.File.Delete(file)
+        End Using
+    End Sub
 End Class
