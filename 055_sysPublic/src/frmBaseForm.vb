@@ -331,6 +331,8 @@ Public Class frmBaseForm
 
     Private Sub frmBaseForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         System.Windows.Forms.Control.CheckForIllegalCrossThreadCalls = False
+        ' Under Mono the grids get, before the screen fills them, the .NET grid behaviour that Mono leaves out.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then Call fMonoGrids(Me)
         sbVer.Text = "ver:" & Me.ProductVersion
 
         Try
@@ -374,6 +376,72 @@ Public Class frmBaseForm
         End If
 
     End Sub
+
+    Private Sub fMonoGrids(ByVal ctl As Control)
+        For Each c As Control In ctl.Controls
+            If TypeOf c Is DataGridView Then Call fMonoGrid(c) Else Call fMonoGrids(c)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Mono's DataGridView (6.8) never raises UserDeletingRow or DefaultValuesNeeded, ends an edit in the
+    ''' new row while the row is still the new row (its cells read empty in CellEndEdit), and its combo
+    ''' cell neither shows nor commits the item's value: these handlers do as .NET does.
+    ''' </summary>
+    Private Sub fMonoGrid(ByVal dgv As DataGridView)
+        Dim pending As DataGridViewCellEventArgs = Nothing
+        ' The Delete key: each selected row is asked for before Mono removes it; a refused one is unselected and so kept.
+        AddHandler dgv.KeyDown, Sub(s, e)
+                                    If e.KeyCode <> Keys.Delete OrElse Not dgv.AllowUserToDeleteRows Then Exit Sub
+                                    For Each r In dgv.SelectedRows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).ToList()
+                                        Dim a As New DataGridViewRowCancelEventArgs(r)
+                                        fRaise(dgv, "OnUserDeletingRow", a)
+                                        If a.Cancel Then r.Selected = False
+                                    Next
+                                End Sub
+        ' Entering the new row asks for its default values.
+        AddHandler dgv.RowEnter, Sub(s, e) If e.RowIndex = dgv.NewRowIndex Then fRaise(dgv, "OnDefaultValuesNeeded", New DataGridViewRowEventArgs(dgv.Rows(e.RowIndex)))
+        ' An edit that ended in the new row ends again once Mono has made it a row (the cell is left then).
+        AddHandler dgv.CellEndEdit, Sub(s, e) pending = If(e.RowIndex = dgv.NewRowIndex, e, Nothing)
+        AddHandler dgv.CellLeave, Sub(s, e)
+                                      If pending Is Nothing OrElse e.RowIndex = dgv.NewRowIndex Then Exit Sub
+                                      Dim a = pending : pending = Nothing : fRaise(dgv, "OnCellEndEdit", a)
+                                  End Sub
+        For Each col In dgv.Columns.OfType(Of DataGridViewComboBoxColumn)()
+            col.CellTemplate = New MonoComboCell
+        Next
+    End Sub
+
+    Private Shared Sub fRaise(ByVal dgv As DataGridView, ByVal name As String, ByVal e As EventArgs)
+        GetType(DataGridView).GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(dgv, {e})
+    End Sub
+
+    ''' <summary>A combo cell that shows the item's text for its value and commits the chosen item's value, as .NET's does.</summary>
+    Private Class MonoComboCell
+        Inherits DataGridViewComboBoxCell
+
+        Private Function fFind(ByVal v As Object, ByVal fromMember As String, ByVal toMember As String) As Object
+            If v Is Nothing OrElse Not TypeOf DataSource Is System.ComponentModel.IListSource OrElse fromMember = "" OrElse toMember = "" Then Return v
+            For Each o In CType(DataSource, System.ComponentModel.IListSource).GetList()
+                Dim p = System.ComponentModel.TypeDescriptor.GetProperties(o)
+                If p(fromMember).GetValue(o) & "" = v & "" Then Return p(toMember).GetValue(o)
+            Next
+            Return v
+        End Function
+
+        Protected Overrides Function GetFormattedValue(ByVal value As Object, ByVal rowIndex As Integer, ByRef cellStyle As DataGridViewCellStyle, ByVal valueTypeConverter As System.ComponentModel.TypeConverter, ByVal formattedValueTypeConverter As System.ComponentModel.TypeConverter, ByVal context As DataGridViewDataErrorContexts) As Object
+            Return MyBase.GetFormattedValue(fFind(value, ValueMember, DisplayMember), rowIndex, cellStyle, valueTypeConverter, formattedValueTypeConverter, context)
+        End Function
+
+        ' Mono parses the text with the old value's type (an id fails): the text is kept, and SetValue maps it.
+        Public Overrides Function ParseFormattedValue(ByVal formattedValue As Object, ByVal cellStyle As DataGridViewCellStyle, ByVal formattedValueTypeConverter As System.ComponentModel.TypeConverter, ByVal valueTypeConverter As System.ComponentModel.TypeConverter) As Object
+            Return formattedValue
+        End Function
+
+        Protected Overrides Function SetValue(ByVal rowIndex As Integer, ByVal value As Object) As Boolean
+            Return MyBase.SetValue(rowIndex, If(IsInEditMode, fFind(value, DisplayMember, ValueMember), value))
+        End Function
+    End Class
 
     Protected Overridable Sub tlAddNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlAddNew.Click
         sbInfo.Text = ""
