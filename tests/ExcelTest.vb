@@ -41,4 +41,16 @@ Public Class ExcelTest
             IO.File.Delete(file)
         End Using
     End Sub
+
+    ''' <summary>A query exported by sysPublic is an .xls with the query's column names and rows.</summary>
+    <Fact>
+    Public Sub QueryExportWritesItsRows()
+        Start.Login()
+        Dim before = Directory.GetFiles(Application.StartupPath, "Exp*.xls")
+        Ui.Run(Sub() Call New clsPublic().gExportDataToExcel("select c002 N'編號',c006 N'狀態' from tbl001 where c002='admin'"))
+        Dim file = Directory.GetFiles(Application.StartupPath, "Exp*.xls").Except(before).Single()
+        Dim sheet As Excel.Worksheet = New Excel.Application().Workbooks.Open(file).Worksheets("Export")
+        Assert.Equal({"編號", "狀態", "admin", "1"}, From r In {1, 2} From c In {1, 2} Select v = (sheet.Cells(r, c).Value & "").ToString())
+        IO.File.Delete(file)
+    End Sub
 End Class
