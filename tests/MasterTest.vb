@@ -15,9 +15,9 @@ Public Class MasterTest
             M.Fill(frm, "cboC003", "B04", "nUpC004", 3) : Ui.Click(frm, "btnAdd")
             Assert.Equal("OK", M.Save(frm))
             Dim id = M.Id("tbl015", "R03")
-            Assert.Equal("B043,B062AB", M.Value("select string_agg(c003||c004||c005, ',' order by c003) from tbl016 where c002=" & id))
+            Assert.Equal("B043,B062AB", Value("select string_agg(c003||c004||c005, ',' order by c003) from tbl016 where c002=" & id))
             M.Search(frm, "txtMC002", "R03") : Ui.Click(frm, "tlDel", DialogResult.Yes)
-            Assert.Equal("0", M.Value("select count(*) from tbl016 where c002=" & id))
+            Assert.Equal("0", Value("select count(*) from tbl016 where c002=" & id))
         End Using
     End Sub
 
@@ -31,7 +31,7 @@ Public Class MasterTest
             M.Fill(frm, "txtC002", "M05", "txtC003", "重複")
             Assert.Equal("機種編號[M05]已存在!", M.Save(frm))
             M.Search(frm, "txtC002", "M05") : Ui.Click(frm, "tlModify") : M.Fill(frm, "chkC007", True) : M.Save(frm)
-            Assert.Equal("機種05 4 8 0", M.Value("select c003||' '||c005||' '||c006||' '||c007 from tbl019 where c002='M05'"))
+            Assert.Equal("機種05 4 8 0", Value("select c003||' '||c005||' '||c006||' '||c007 from tbl019 where c002='M05'"))
             M.Search(frm, "txtC002", "M05") : Ui.Click(frm, "tlDel", DialogResult.Yes)
             Assert.Equal("", M.Id("tbl019", "M05"))
         End Using
@@ -42,7 +42,7 @@ Public Class MasterTest
         Dim file = M.Xls({"no", "name", "cus", "in", "out", "note"}, {"M05I", "匯入", "CM", 2, 10, "r"}, {"M05I", "重複", "", 1, 1, ""})
         Using frm = Start.Open("C005")
             Assert.Equal({"OK", "機種編號[M05I]已存在!"}, M.Import(frm, file))
-            Assert.Equal("匯入 CM 2 10 1", M.Value("select c003||' '||c004||' '||c005||' '||c006||' '||c007 from tbl019 where c002='M05I'"))
+            Assert.Equal("匯入 CM 2 10 1", Value("select c003||' '||c004||' '||c005||' '||c006||' '||c007 from tbl019 where c002='M05I'"))
         End Using
     End Sub
 
@@ -54,20 +54,20 @@ Public Class MasterTest
             M.Fill(frm, "txtC003", "工藝06", "rdoC004_2", True, "txtC008", "0.1")
             Assert.Equal("OK", M.Save(frm))
             Dim id = M.Id("tbl020", "R06")
-            Assert.Equal("工藝06 1 1 0 1 0.1 200 2 1", M.Value("select concat_ws(' ',c003,c004,c005,c006,c007,c008,c009,c010,c011) from tbl020 where c001=" & id))
-            M.Exec("insert into tbl023(c002,c003,c004) values('" & id & "','E06','不良')")
+            Assert.Equal("工藝06 1 1 0 1 0.1 200 2 1", Value("select concat_ws(' ',c003,c004,c005,c006,c007,c008,c009,c010,c011) from tbl020 where c001=" & id))
+            Exec("insert into tbl023(c002,c003,c004) values('" & id & "','E06','不良')")
             Ui.Click(frm, "tlRefresh") : M.Select(frm, id) : Ui.Click(frm, "tlModify")
             M.Fill(frm, "txtC002", "R06B", "txtC003", "工藝06B") : M.Save(frm)
             ' A renamed route keeps its bad codes; deleting it removes them.
-            Assert.Equal("R06B 工藝06B E06", M.Value("select c002_name||' '||c003 from v_t23 where c002_no='" & id & "'"))
+            Assert.Equal("R06B 工藝06B E06", Value("select c002_name||' '||c003 from v_t23 where c002_no='" & id & "'"))
             M.Select(frm, id) : Ui.Click(frm, "tlDel", DialogResult.Yes)
-            Assert.Equal("", M.Id("tbl020", "R06B") & M.Value("select c001 from tbl023 where c003='E06'"))
+            Assert.Equal("", M.Id("tbl020", "R06B") & Value("select c001 from tbl023 where c003='E06'"))
         End Using
     End Sub
 
     <Fact>
     Public Sub C008_MaintainsBadCodesPerRoute()
-        M.Exec("insert into tbl020(c002,c003,c011) values('R08','工藝08','1'),('R08B','工藝08B','1')")
+        Exec("insert into tbl020(c002,c003,c011) values('R08','工藝08','1'),('R08B','工藝08B','1')")
         Dim r = M.Id("tbl020", "R08")
         Using frm = Start.Open("C008")
             Ui.Click(frm, "tlAddNew")
@@ -76,26 +76,26 @@ Public Class MasterTest
             Assert.Equal("OK", M.Save(frm))
             M.Select(frm, M.Id("tbl020", "R08B")) : M.Fill(frm, "txtC003", "E08", "txtC004", "開路")
             Assert.Equal("編號[E08]已存在!", M.Save(frm))
-            Dim id = M.Value("select c001 from tbl023 where c003='E08'")
+            Dim id = Value("select c001 from tbl023 where c003='E08'")
             Ui.Click(frm, "tlRefresh") : M.Select(frm, r, id) : Ui.Click(frm, "tlModify")
             M.Fill(frm, "txtC004", "斷路") : M.Save(frm)
-            Assert.Equal(r & " 斷路 1", M.Value("select concat_ws(' ',c002,c004,c006) from tbl023 where c001=" & id))
+            Assert.Equal(r & " 斷路 1", Value("select concat_ws(' ',c002,c004,c006) from tbl023 where c001=" & id))
             M.Select(frm, r, id) : Ui.Click(frm, "tlDel", DialogResult.Yes)
-            Assert.Equal("", M.Value("select c001 from tbl023 where c001=" & id))
+            Assert.Equal("", Value("select c001 from tbl023 where c001=" & id))
         End Using
     End Sub
 
     <Fact>
     Public Sub C008_ImportsBadCodesAndKeepsTheCodeChosen()
-        M.Exec("insert into tbl020(c002,c003,c011) values('R08I','工藝08I','1')")
+        Exec("insert into tbl020(c002,c003,c011) values('R08I','工藝08I','1')")
         Dim r = M.Id("tbl020", "R08I")
-        M.Exec("insert into tbl023(c002,c003,c004) values('" & r & "','E08I0','原有')")
+        Exec("insert into tbl023(c002,c003,c004) values('" & r & "','E08I0','原有')")
         Dim file = M.Xls({"route", "no", "name", "flag", "note"}, {"R08I", "E08I1", "匯入1", "是", ""}, {"R08I", "E08I2", "匯入2", "否", ""}, {"R08X", "E08I3", "", "", ""})
         Using frm = Start.Open("C008")
-            M.Select(frm, r, M.Value("select c001 from tbl023 where c003='E08I0'"))
+            M.Select(frm, r, Value("select c001 from tbl023 where c003='E08I0'"))
             Assert.Equal({"OK", "OK", "工藝別[R08X]不存在!"}, M.Import(frm, file))
             Ui.Click(frm, "tlModify") : M.Fill(frm, "txtC004", "改名") : M.Save(frm)
-            Assert.Equal("E08I0改名0,E08I1匯入11,E08I2匯入20", M.Value("select string_agg(c003||c004||coalesce(c006,''), ',' order by c003) from tbl023 where c002='" & r & "'"))
+            Assert.Equal("E08I0改名0,E08I1匯入11,E08I2匯入20", Value("select string_agg(c003||c004||coalesce(c006,''), ',' order by c003) from tbl023 where c002='" & r & "'"))
         End Using
     End Sub
 
@@ -107,12 +107,12 @@ Public Class MasterTest
             M.Fill(frm, "txtC002", "P09", "txtC003", "料09")
             Assert.Equal("OK", M.Save(frm))
             M.Search(frm, "txtC002", "P09") : Ui.Click(frm, "tlModify") : M.Fill(frm, "txtC005", "0402") : M.Save(frm)
-            Assert.Equal("料09 0402", M.Value("select c003||' '||c005 from tbl024 where c002='P09'"))
+            Assert.Equal("料09 0402", Value("select c003||' '||c005 from tbl024 where c002='P09'"))
             ' A part on a BOM line is kept.
-            M.Exec("insert into tbl026(c002,c003,c004) select 0,'P09',c001 from tbl024 where c002='P09'")
+            Exec("insert into tbl026(c002,c003,c004) select 0,'P09',c001 from tbl024 where c002='P09'")
             M.Search(frm, "txtC002", "P09") : Ui.Click(frm, "tlDel", DialogResult.Yes)
-            Assert.Equal("料號[P09]已使用,不能刪除!", M.Info(frm))
-            M.Exec("delete from tbl026 where c003='P09'")
+            Assert.Equal("料號[P09]已使用,不能刪除!", Info(frm))
+            Exec("delete from tbl026 where c003='P09'")
             Ui.Click(frm, "tlDel", DialogResult.Yes)
             Assert.Equal("", M.Id("tbl024", "P09"))
         End Using
@@ -123,7 +123,7 @@ Public Class MasterTest
         Dim file = M.Xls({"no", "name", "pkg", "spec", "note"}, {"P09I", "匯入", "0603", "10K", "r"}, {"", "空行", "", "", ""})
         Using frm = Start.Open("C009")
             Assert.Equal({"OK"}, M.Import(frm, file))
-            Assert.Equal("匯入 0603 10K r", M.Value("select concat_ws(' ',c003,c004,c005,c006) from tbl024 where c002='P09I'"))
+            Assert.Equal("匯入 0603 10K r", Value("select concat_ws(' ',c003,c004,c005,c006) from tbl024 where c002='P09I'"))
         End Using
     End Sub
 
@@ -138,7 +138,7 @@ Public Class MasterTest
             Dim id = M.Id("tbl032", "S14")
             Ui.Click(frm, "tlRefresh") : M.Select(frm, id) : Ui.Click(frm, "tlModify")
             M.Fill(frm, "dtC004", Today.AddHours(18)) : M.Save(frm)
-            Assert.Equal("08:00:00 18:00:00", M.Value("select c003||' '||c004 from tbl032 where c001=" & id))
+            Assert.Equal("08:00:00 18:00:00", Value("select c003||' '||c004 from tbl032 where c001=" & id))
             M.Select(frm, id) : Ui.Click(frm, "tlDel", DialogResult.Yes)
             Assert.Equal("", M.Id("tbl032", "S14"))
         End Using
@@ -147,28 +147,9 @@ End Class
 
 ''' <summary>Reading back and driving the master screens.</summary>
 Friend Module M
-    Private ReadOnly fSys As New clsPublic
-
-    ''' <summary>The first value of a query through sysPublic, "" when there is no row.</summary>
-    Function Value(ByVal sql As String) As String
-        Start.Login()
-        Dim dt As New DataTable
-        fSys.gExecuteDT(sql, dt)
-        Return If(dt.Rows.Count = 0, "", dt.Rows(0)(0) & "")
-    End Function
-
     ''' <summary>The id (c001) of a master row by its code (c002), "" when there is none.</summary>
     Function Id(ByVal tbl As String, ByVal code As String) As String
         Return Value("select c001 from " & tbl & " where c002='" & code & "'")
-    End Function
-
-    Sub Exec(ByVal sql As String)
-        Start.Login()
-        fSys.gExecuteSQL(sql)
-    End Sub
-
-    Function Info(ByVal frm As Form) As String
-        Return Ui.Item(frm, "sbInfo").Text
     End Function
 
     ''' <summary>Clicks Save; returns the status text.</summary>

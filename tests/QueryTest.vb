@@ -26,7 +26,7 @@ Public Class QueryTest
         Proc("usp_SaveTbl042_NG", "@c002", "Q0001", "@c003", St("Q2"), "@c004", Rt("Q2"), "@c007", u)
         Exec("insert into tbl023(c002,c003,c004,c006) values('Q2','QE1','短路','0')")
         Exec("insert into tbl044(c002,c003,c004) select h.ID,c.c001,'R1' from v_t43 h,tbl023 c where h.Barcode='Q0001' and c.c003='QE1'")
-        Proc("usp_UpdateTbl043", "@c002", Q("select RepairNo from v_t43 where Barcode='Q0001'"), "@C004", "G02", "@C005", Rt("Q2"), "@c006", u)
+        Proc("usp_UpdateTbl043", "@c002", Value("select RepairNo from v_t43 where Barcode='Q0001'"), "@C004", "G02", "@C005", Rt("Q2"), "@c006", u)
         For Each b In {"Q0002", "Q0003", "Q0004", "Q0005"}
             Post(b, "Q1")
         Next

@@ -12,9 +12,8 @@ Public Class ReportSyncTest
         File.WriteAllText(local, "old")
         File.SetLastWriteTime(local, Now.AddDays(-1))
         File.WriteAllText(Path.Combine(share, "rpt", "SyncTest.xls"), "new")
-        Dim cs As New clsPublic
-        cs.gExecuteSQL("delete from tbl011 where c003='SYNC'")
-        cs.gExecuteSQL("insert into tbl011(c002,c003,c004,c005) values('C014','SYNC','SyncTest.xls','1')")
+        Exec("delete from tbl011 where c003='SYNC'")
+        Exec("insert into tbl011(c002,c003,c004,c005) values('C014','SYNC','SyncTest.xls','1')")
         Dim saved = clsPublic.gUpdateInfo
         clsPublic.gUpdateInfo.serverUpdatePath = share
         clsPublic.gUpdateInfo.serverRptPath = share & "\rpt"

@@ -41,10 +41,10 @@ Public Class ServerLevelTest
     <Fact>
     Public Sub RestoreDatabase_RestoresABackupIntoANewDatabase()
         Start.Login()
-        Dim main = SystemTest.Value("select db_name()"), bak = Path.Combine(Application.StartupPath, "dbback", "srv.bak")
+        Dim main = Value("select db_name()"), bak = Path.Combine(Application.StartupPath, "dbback", "srv.bak")
         Dim src = main & "_src", dst = main & "_dst"
         For Each d In {src, dst}
-            If SystemTest.Value("select name from master..sysdatabases where name='" & d & "'") <> "" Then Sql(main, "drop database " & d)
+            If Value("select name from master..sysdatabases where name='" & d & "'") <> "" Then Sql(main, "drop database " & d)
         Next
         Sql(main, "create database [" & src & "] on(name=[" & src & "],filename='/tmp/" & src & ".mdf') log on(name=[" & src & "_log],filename='/tmp/" & src & "_log.ldf')")
         Sql(src, "create table t(c001 varchar(10))", "insert into t values('restored')")
@@ -61,7 +61,7 @@ Public Class ServerLevelTest
     <Fact>
     Public Sub RestoreDatabase_ReportsAMissingBackupFile()
         Start.Login()
-        Dim r = Restore(SystemTest.Value("select db_name()"), Path.Combine(Application.StartupPath, "dbback", "none.bak"))
+        Dim r = Restore(Value("select db_name()"), Path.Combine(Application.StartupPath, "dbback", "none.bak"))
         Assert.Equal({"OK", "OK", "OK", "Fail"}, r.Take(4))
         Assert.Contains("Cannot open backup device", r(4))
     End Sub
@@ -74,7 +74,7 @@ Public Class ServerLevelTest
                           Ui.Click(frm, "tlRefresh")
                           Return CType(Ui.Item(frm, "dgView"), DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(2).Value & "").ToList()
                       End Function
-            Dim c = Cnn(SystemTest.Value("select db_name()")), cmd As New SqlCommand("usp_UserPermissions", c) With {.CommandType = CommandType.StoredProcedure}
+            Dim c = Cnn(Value("select db_name()")), cmd As New SqlCommand("usp_UserPermissions", c) With {.CommandType = CommandType.StoredProcedure}
             For Each p In {"@UserID=admin", "@UserName=Z001", "@UserDeptName=", "@ComputerName=SRV-PC", "@ComputerIP=", "@ComputerMac=", "@LoginTime=2020-01-01 00:00:00", "@RoleID=100"}
                 cmd.Parameters.AddWithValue(p.Split("="c)(0), p.Split("="c)(1))
             Next

@@ -24,9 +24,9 @@ Public Class ShopFloorPostTest
         Click(f, "btnSave")
         Assert.Equal("NG", Text(f, "lblC002State"))
         Assert.Equal({"2", "1", "1"}, {Text(f, "txtISNCount"), Text(f, "txtISNOK"), Text(f, "txtISNNG")})
-        Assert.Equal("HAE2", Q("select BadCode from v_t44 where Barcode='HA0002'"))
+        Assert.Equal("HAE2", Value("select BadCode from v_t44 where Barcode='HA0002'"))
         Assert.Contains("過帳明細信息查詢", Click(f, "btnFindNG"))
-        Assert.Equal("1", Q($"select count(*) from v_t42 where machineid={St("HA1")} and BarcodeState='NG'"))
+        Assert.Equal("1", Value($"select count(*) from v_t42 where machineid={St("HA1")} and BarcodeState='NG'"))
         f.Close()
     End Sub
 
@@ -85,10 +85,10 @@ Public Class ShopFloorPostTest
         Dim f = Show("H003")
         Enter(f, "txtC005", "HET") : Enter(f, "txtC006", "HES") : Enter(f, "txtC007", "HEQ")
         Click(f, "btnOpen")
-        Assert.Equal(Q("select c027 from tbl033 where c002='HET'"), Text(f, "txtC005OpenTime"))
+        Assert.Equal(Value("select c027 from tbl033 where c002='HET'"), Text(f, "txtC005OpenTime"))
         Enter(f, "txtC002", "HE0001")
         Click(f, "btnOK")
-        Assert.Equal("HET HES HEQ", Q("select c009+' '+c010+' '+c011 from tbl042 where c002='HE0001'"))
+        Assert.Equal("HET HES HEQ", Value("select c009+' '+c010+' '+c011 from tbl042 where c002='HE0001'"))
         Exec($"update tbl033 set c027='{Format(Now.AddHours(-9), "yyyy-MM-dd HH:mm:ss")}' where c002='HET'")
         Enter(f, "txtC002", "HE0002")
         Assert.Contains("錫膏[HET]已超過使用時間!", Click(f, "btnOK"))
@@ -108,7 +108,7 @@ Public Class ShopFloorPostTest
         Click(f, "btnOpen")
         Enter(f, "txtC002", "HF0001")
         Click(f, "btnOK")
-        Assert.Equal("HFT", Q("select c009+isnull(c010,'') from tbl042 where c002='HF0001'"))
+        Assert.Equal("HFT", Value("select c009+isnull(c010,'') from tbl042 where c002='HF0001'"))
         f.Close()
     End Sub
 
@@ -132,7 +132,7 @@ Public Class ShopFloorPostTest
         Enter(f, "txtWo", "HG") : Click(f, "btnWoOk")
         PickItem(f, "lstOther", 0)
         Enter(f, "txtC002", "HG0004")
-        Assert.Equal("HG-0002", Q("select c006 from tbl041 where c002='HG0004'"))
+        Assert.Equal("HG-0002", Value("select c006 from tbl041 where c002='HG0004'"))
         f.Close()
     End Sub
 
@@ -161,7 +161,7 @@ Public Class ShopFloorPostTest
         Click(f, "btnNewPkgNo")
         Assert.Equal("HL-0002", Text(f, "txtNewPkgNo"))
         PickItem(f, "lstResult", 0)
-        Assert.Equal("HL-0002", Q("select c006 from tbl041 where c002='HL0001'"))
+        Assert.Equal("HL-0002", Value("select c006 from tbl041 where c002='HL0001'"))
         Assert.Contains("箱號:HL-0002", Printed(Sub() Click(f, "btnNewPrint")))
         f.Close()
     End Sub
@@ -181,7 +181,7 @@ Public Class ShopFloorPostTest
         Enter(f, "txtPkgNo", "KA-0001")
         Enter(f, "txtPallet", "P1")
         Assert.Equal("2", Text(f, "txtC005Qty"))
-        Assert.Equal("P1", Q("select c004 from tbl046 where c003='KA-0001'"))
+        Assert.Equal("P1", Value("select c004 from tbl046 where c003='KA-0001'"))
         Enter(f, "txtPkgNo", "KA-0001")
         Assert.Equal("箱號[KA-0001]已出貨!", Info(f))
         Dim before = IO.Directory.GetFiles(Application.StartupPath, "Exp*.xls")

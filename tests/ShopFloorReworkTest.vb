@@ -16,7 +16,7 @@ Public Class ShopFloorReworkTest
         Pick(f, "tvwResult", "IA1 IA1n")
         Click(f, "tlSave")
         Assert.Equal("OK", Info(f))
-        Dim seq = Function(n As Integer) Q($"select r.c002 from tbl021 x join tbl020 r on r.c001=x.c003 join tbl039 w on w.c001=x.c002 where x.c005='1' and w.c002='IAR' and x.c004={n}")
+        Dim seq = Function(n As Integer) Value($"select r.c002 from tbl021 x join tbl020 r on r.c001=x.c003 join tbl039 w on w.c001=x.c002 where x.c005='1' and w.c002='IAR' and x.c004={n}")
         Assert.Equal({"IA3", "IA1"}, {seq(1), seq(2)})
         f.Close()
     End Sub
@@ -86,8 +86,8 @@ Public Class ShopFloorReworkTest
         Ui.Pick = ""
         Click(f, "btnOK")
         Click(f, "tlSave")
-        Assert.Equal("G02", Q("select RepairState from v_t43 where Barcode='JA0001'"))
-        Assert.Equal("R1 JAP", Q("select RepairLocation+' '+RepairPN from v_t44 where Barcode='JA0001'"))
+        Assert.Equal("G02", Value("select RepairState from v_t43 where Barcode='JA0001'"))
+        Assert.Equal("R1 JAP", Value("select RepairLocation+' '+RepairPN from v_t44 where Barcode='JA0001'"))
         f.Close()
         Assert.Equal("條碼[JA0001]應返回工藝別[JA1]!", Post("JA0001", "JA2"))
         Assert.Equal("OK", Post("JA0001", "JA1"))

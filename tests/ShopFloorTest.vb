@@ -9,17 +9,6 @@ Imports System.Reflection
 Public Class ShopFloor
     Private Shared ReadOnly Db As New clsPublic
 
-    Protected Shared Sub Exec(ByVal sql As String)
-        Start.Login()
-        Db.gExecuteSQL(sql)
-    End Sub
-
-    ''' <summary>The first cell of a query ("" when none).</summary>
-    Protected Shared Function Q(ByVal sql As String) As String
-        Dim dt = Db.gExecuteDT(sql, New DataTable)
-        Return If(dt Is Nothing OrElse dt.Rows.Count = 0, "", dt.Rows(0)(0) & "")
-    End Function
-
     ''' <summary>Runs a procedure with the given (name, value) inputs as the screens do; returns its @RETURN.</summary>
     Protected Shared Function Proc(ByVal name As String, ByVal ParamArray args() As Object) As String
         Using cn As New SqlConnection(clsPublic.gStrConn.StrCnn), cmd As New SqlCommand(name, cn) With {.CommandType = CommandType.StoredProcedure}
@@ -58,10 +47,10 @@ Public Class ShopFloor
     End Sub
 
     Protected Shared Function St(ByVal r As String) As Integer
-        Return Val(Q($"select c001 from tbl031 where c003='{r}'"))
+        Return Val(Value($"select c001 from tbl031 where c003='{r}'"))
     End Function
     Protected Shared Function Rt(ByVal r As String) As Integer
-        Return Val(Q($"select c001 from tbl020 where c002='{r}'"))
+        Return Val(Value($"select c001 from tbl020 where c002='{r}'"))
     End Function
 
     ''' <summary>Posts barcode b OK at route r's station.</summary>
@@ -76,7 +65,7 @@ Public Class ShopFloor
     ''' <summary>Route r posts on screen form (A002's route), and this PC is bound to r's station (A006).</summary>
     Protected Shared Sub Bind(ByVal form As String, ByVal r As String)
         Exec($"update tbl005 set c010={Rt(r)} where c003='{form}'")
-        clsPublic.gWorkEvt.workLine_ID = Val(Q($"select c002 from tbl031 where c003='{r}'"))
+        clsPublic.gWorkEvt.workLine_ID = Val(Value($"select c002 from tbl031 where c003='{r}'"))
         clsPublic.gWorkEvt.workStation_ID = St(r)
         clsPublic.gWorkEvt.workStation_No = r
         clsPublic.gWorkEvt.workRoute_ID = Rt(r)
@@ -97,9 +86,6 @@ Public Class ShopFloor
     End Function
     Protected Shared Function Text(ByVal f As Form, ByVal name As String) As String
         Return Ui.Item(f, name).Text
-    End Function
-    Protected Shared Function Info(ByVal f As Form) As String
-        Return Text(f, "sbInfo")
     End Function
 
     ''' <summary>Raises a control's event (OnKeyDown, OnDoubleClick...) as the user's action does; returns the boxes shown.</summary>
@@ -144,7 +130,7 @@ Public Class ShopFloorTest
         Dim f = Show("D002")
         Pick(f, "tvwBegin", "DA1")
         Click(f, "btnBegin")
-        Assert.Equal(Q("select c021 from tbl033 where c002='DA1'"), Text(f, "lblBegin"))
+        Assert.Equal(Value("select c021 from tbl033 where c002='DA1'"), Text(f, "lblBegin"))
         Assert.True(CType(Ui.Item(f, "TimerEnd"), Timer).Enabled)
         ' a tick that comes after the warming time (c015 2 h) has run out stops the countdown
         Ui.Item(f, "lblBegin").Text = Format(Now.AddHours(-2).AddSeconds(-3), "yyyy-MM-dd HH:mm:ss")
@@ -155,12 +141,12 @@ Public Class ShopFloorTest
         Click(f, "tlRefresh")
         Pick(f, "tvwEnd", "DA1")
         Click(f, "btnEnd")
-        Assert.Equal(Q("select c022 from tbl033 where c002='DA1'"), Text(f, "lblEnd"))
+        Assert.Equal(Value("select c022 from tbl033 where c002='DA1'"), Text(f, "lblEnd"))
         f.Close()
         f = Show("D003")
         Pick(f, "tvwBegin", "DA1")
         Click(f, "btnBegin")
-        Assert.NotEqual("", Q("select c024 from tbl033 where c002='DA1'"))
+        Assert.NotEqual("", Value("select c024 from tbl033 where c002='DA1'"))
         f.Close()
     End Sub
 
@@ -175,11 +161,11 @@ Public Class ShopFloorTest
         Assert.True(Ui.Item(f, "btnEnd").Enabled)
         Pick(f, "tvwBegin", "EA1")
         Click(f, "btnBegin")
-        Assert.Equal(d(0), Q("select c016 from tbl036 where c002='EA1'"))
-        Assert.Equal("", Q("select isnull(m.c004,'') from tbl037 m join tbl036 k on k.c001=m.c002 where k.c002='EA1'"))
+        Assert.Equal(d(0), Value("select c016 from tbl036 where c002='EA1'"))
+        Assert.Equal("", Value("select isnull(m.c004,'') from tbl037 m join tbl036 k on k.c001=m.c002 where k.c002='EA1'"))
         Pick(f, "tvwEnd", "EA2")
         Click(f, "btnEnd")
-        Assert.Equal(d(0), Q("select c015 from tbl036 where c002='EA2'"))
+        Assert.Equal(d(0), Value("select c015 from tbl036 where c002='EA2'"))
         f.Close()
     End Sub
 
@@ -205,7 +191,7 @@ Public Class ShopFloorTest
         Assert.Equal("FP", Text(f, "txtC004"))
         Assert.Contains("Qty:5", Printed(Sub() Click(f, "tlPrint")))
         Click(f, "tlDel", DialogResult.Yes)
-        Assert.Equal("0", Q($"select count(*) from tbl038 where c002='{sn}'"))
+        Assert.Equal("0", Value($"select count(*) from tbl038 where c002='{sn}'"))
         f.Close()
     End Sub
 
@@ -240,15 +226,15 @@ Public Class ShopFloorTest
         Assert.Equal("上料完成!", Info(u))
         Click(f, "btnFind")
         Assert.Equal(1, CType(Ui.Item(f, "lstUpLoad"), ListView).Items.Count)
-        Assert.Equal("UPLOADING", Q("select Result from dbo.fn_ChkUpLoad(N'HCS',N'HC')"))
+        Assert.Equal("UPLOADING", Value("select Result from dbo.fn_ChkUpLoad(N'HCS',N'HC')"))
         scan("CHANGE ADMIN A1 HCT1 HCT3")
         Assert.EndsWith("換料OK!", Info(u))
-        Assert.Equal("HCT3", Q("select c004_no from v_t51 where c002_stackno='HCS' and c003_slotno='A1' and c008 is null"))
+        Assert.Equal("HCT3", Value("select c004_no from v_t51 where c002_stackno='HCS' and c003_slotno='A1' and c008 is null"))
         scan("UNDO")
         Assert.Equal("UNDO", Text(u, "sbNote"))
         scan("DOWNLOAD ADMIN HC")
         Assert.EndsWith("下料OK!", Info(u))
-        Assert.Equal("0", Q("select count(*) from v_t51 where c002_stackno='HCS' and c008 is null"))
+        Assert.Equal("0", Value("select count(*) from v_t51 where c002_stackno='HCS' and c008 is null"))
         u.Close() : f.Close()
     End Sub
 End Class

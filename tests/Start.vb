@@ -10,12 +10,12 @@ Public Module Start
     Public Function SaveConnection(ByVal pwd As String) As List(Of String)
         Using frm As New CntSvr.frmConnectServer
             frm.Show()
-            frm.Controls.Find("txtServer", True)(0).Text = "127.0.0.1," & Port
-            CType(frm.Controls.Find("cboType", True)(0), ComboBox).SelectedIndex = 1
-            frm.Controls.Find("txtData", True)(0).Text = If(Environment.GetEnvironmentVariable("PGDB"), "mes")
-            frm.Controls.Find("txtUid", True)(0).Text = "mes"
-            frm.Controls.Find("txtPwd", True)(0).Text = pwd
-            frm.Controls.Find("txtTime", True)(0).Text = "30"
+            Ui.Item(frm, "txtServer").Text = "127.0.0.1," & Port
+            CType(Ui.Item(frm, "cboType"), ComboBox).SelectedIndex = 1
+            Ui.Item(frm, "txtData").Text = If(Environment.GetEnvironmentVariable("PGDB"), "mes")
+            Ui.Item(frm, "txtUid").Text = "mes"
+            Ui.Item(frm, "txtPwd").Text = pwd
+            Ui.Item(frm, "txtTime").Text = "30"
             Return Click(frm, "btnOk")
         End Using
     End Function
@@ -38,4 +38,18 @@ Public Module Start
         Login()
         Return MES.modMain.gOpenMenuForm(code)
     End Function
+
+    ''' <summary>The first value of a query through sysPublic, "" when there is no row.</summary>
+    Public Function Value(ByVal sql As String) As String
+        Login()
+        Dim dt As New DataTable
+        Call New clsPublic().gExecuteDT(sql, dt)
+        Return If(dt.Rows.Count = 0, "", dt.Rows(0)(0) & "")
+    End Function
+
+    ''' <summary>Runs a statement through sysPublic.</summary>
+    Public Sub Exec(ByVal sql As String)
+        Login()
+        Call New clsPublic().gExecuteSQL(sql)
+    End Sub
 End Module

@@ -9,7 +9,7 @@ Public Class StartTest
     Public Sub AdministratorLogsInOnTrial()
         Start.Login()
         Assert.Equal(CInt(clsPublic.enSoftRegResult.enMinRestart), clsPublic.gSoftRegInfo.RegReturn)
-        Assert.NotEqual("", SystemTest.Value("select c001 from tbl010 where c006='UserLoginOn' and c002=" & clsPublic.gUserLoginInfo.UserID))
+        Assert.NotEqual("", Value("select c001 from tbl010 where c006='UserLoginOn' and c002=" & clsPublic.gUserLoginInfo.UserID))
         Assert.Equal("用戶名或密碼錯誤!", MES.modMain.gLogin("admin", "wrong"))
     End Sub
 

@@ -5,19 +5,6 @@ Imports System.Reflection
 ''' The system screens' jobs (A, B, C001, C002, Z), each through its screen as a user runs it.
 ''' </summary>
 Public Class SystemTest
-    Private Shared ReadOnly fSys As New clsPublic
-
-    ''' <summary>The first value of a query through sysPublic, "" when there is no row.</summary>
-    Friend Shared Function Value(ByVal sql As String) As String
-        Dim dt As New DataTable
-        fSys.gExecuteDT(sql, dt)
-        Return If(dt.Rows.Count = 0, "", dt.Rows(0)(0) & "")
-    End Function
-
-    Private Shared Function Info(ByVal frm As Form) As String
-        Return Ui.Item(frm, "sbInfo").Text
-    End Function
-
     ''' <summary>Selects the node at the key path of the screen's tree (its AfterSelect runs).</summary>
     Private Shared Function Pick(ByVal frm As Form, ByVal ParamArray path() As String) As TreeNode
         Dim tvw As TreeView = Ui.Item(frm, "tvwResult")
@@ -45,9 +32,9 @@ Public Class SystemTest
 
     ''' <summary>A line, a route and a station on them; returns the line and station ids.</summary>
     Private Shared Function Station(ByVal k As String) As String()
-        fSys.gExecuteSQL("insert into tbl030(c002,c003) values('L" & k & "','線" & k & "')")
-        fSys.gExecuteSQL("insert into tbl020(c002,c003,c011) values('R" & k & "','工藝" & k & "','1')")
-        fSys.gExecuteSQL("insert into tbl031(c002,c003,c004,c005) select l.c001,'M" & k & "','機台" & k & "',r.c001 from tbl030 l,tbl020 r where l.c002='L" & k & "' and r.c002='R" & k & "'")
+        Exec("insert into tbl030(c002,c003) values('L" & k & "','線" & k & "')")
+        Exec("insert into tbl020(c002,c003,c011) values('R" & k & "','工藝" & k & "','1')")
+        Exec("insert into tbl031(c002,c003,c004,c005) select l.c001,'M" & k & "','機台" & k & "',r.c001 from tbl030 l,tbl020 r where l.c002='L" & k & "' and r.c002='R" & k & "'")
         Return {Value("select c002 from tbl031 where c003='M" & k & "'"), Value("select c001 from tbl031 where c003='M" & k & "'")}
     End Function
 
@@ -118,7 +105,7 @@ Public Class SystemTest
             Ui.Click(frm, "tlSave")
         End Using
         Assert.Equal(clsPublic.gUserLoginInfo.CmpName, Value("select c007 from tbl031 where c001=" & s(1)))
-        fSys.gOpenWorkEvt()
+        Call New clsPublic().gOpenWorkEvt()
         Assert.Equal("RA6 工藝A6", clsPublic.gWorkEvt.workRoute_No)
         Assert.Equal(CInt(s(1)), clsPublic.gWorkEvt.workStation_ID)
     End Sub
@@ -126,7 +113,7 @@ Public Class SystemTest
     <Fact>
     Public Sub A007_UnlocksAStation()
         Dim s = Station("A7")
-        fSys.gExecuteSQL("insert into tbl022(c002,c003,c007) values(" & s(1) & ",1,'PC7')")
+        Exec("insert into tbl022(c002,c003,c007) values(" & s(1) & ",1,'PC7')")
         Assert.Equal("0", Value("select c006 from tbl031 where c001=" & s(1)))
         Using frm = Start.Open("A007")
             Dim dgv As DataGridView = Ui.Item(frm, "dgvResult")
@@ -141,9 +128,9 @@ Public Class SystemTest
     ''' <summary>A right granted in B002 lets the role's user press the button; without one it is refused.</summary>
     <Fact>
     Public Sub B002_GrantsTheRightsTheToolbarChecks()
-        fSys.gExecuteSQL("insert into tbl007(c002,c003) values('TB2','角色')")
-        fSys.gExecuteSQL("insert into tbl001(c002,c003,c004) values('tb2','p','用戶')")
-        fSys.gExecuteSQL("insert into tbl009(c002,c003) select u.c001,g.c001 from tbl001 u,tbl007 g where u.c002='tb2' and g.c002='TB2'")
+        Exec("insert into tbl007(c002,c003) values('TB2','角色')")
+        Exec("insert into tbl001(c002,c003,c004) values('tb2','p','用戶')")
+        Exec("insert into tbl009(c002,c003) select u.c001,g.c001 from tbl001 u,tbl007 g where u.c002='tb2' and g.c002='TB2'")
         Dim addNew = Function(code As String)
                          Using f = Start.Open(code)
                              Return Ui.Click(f, "tlAddNew")
@@ -193,7 +180,7 @@ Public Class SystemTest
 
     <Fact>
     Public Sub B004_AssignsAndRemovesRoles()
-        fSys.gExecuteSQL("insert into tbl001(c002,c003,c004) values('tb4','p','用戶')")
+        Exec("insert into tbl001(c002,c003,c004) values('tb4','p','用戶')")
         Dim sql = "select c003_no from v_t09 where c002_no='tb4'"
         Using frm = Start.Open("B004")
             Ui.Item(frm, "cboC002").SelectedValue = "tb4"

@@ -46,6 +46,11 @@ Public Module Ui
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(fAll(x)))
     End Function
 
+    ''' <summary>The form's status text (frmBaseForm's sbInfo).</summary>
+    Public Function Info(ByVal frm As Form) As String
+        Return Item(frm, "sbInfo").Text
+    End Function
+
     Private Sub fTick(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Visible OrElse Not f.Modal Then Continue For

@@ -736,12 +736,9 @@ Public Class clsPublic
     End Function
 
     Public Function gExecuteDT(ByVal mExcelFileName As String) As DataTable
-        Dim mOleConn As OleDb.OleDbConnection
         Dim WsApp As Microsoft.Office.Interop.Excel.Application
         Dim WbBook As Microsoft.Office.Interop.Excel.Workbook
         Dim WsSheet As Microsoft.Office.Interop.Excel.Worksheet
-        Dim mSql As String = "SELECT * FROM [Export$]"
-        Dim mConnStr As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & mExcelFileName & ";Extended Properties=Excel 8.0;"
 
         Try
             WsApp = New Microsoft.Office.Interop.Excel.ApplicationClass
@@ -749,7 +746,6 @@ Public Class clsPublic
             WsApp.Application.Visible = False
             WbBook = WsApp.Workbooks.Open(mExcelFileName)
             WsSheet = CType(WbBook.Worksheets(1), Microsoft.Office.Interop.Excel.Worksheet)
-            mSql = "SELECT * FROM [" & WsSheet.Name.Trim & "$]"
             ' Jet OLE DB is not there under Mono: the rows are read from the open sheet as Jet gives
             ' them (first row = column names, an empty one F1, F2...; numbers as Double).
             Dim mDt As New DataTable
@@ -773,15 +769,12 @@ Public Class clsPublic
 
             GC.Collect()
 
-            mOleConn = Nothing
-
             Return mDt
         Catch ex As Exception
             WsSheet = Nothing
             WbBook = Nothing
             WsApp = Nothing
             GC.Collect()
-            mOleConn = Nothing
             Throw ex
         End Try
     End Function

@@ -80,7 +80,7 @@ Public Module modMain
         da.SelectCommand.Parameters.Add("@sC003", SqlDbType.NVarChar, 20).Value = mFormCode
         da.Fill(dt)
         Dim strPrg As String = dt.Rows(0)("sC006").ToString.Trim
-        Dim asm As Reflection.Assembly = Reflection.Assembly.LoadFrom(IO.Path.Combine(clsPublic.gUpdateInfo.localStartupPath, "dll", strPrg & ".dll"))
+        Dim asm As Reflection.Assembly = Reflection.Assembly.LoadFrom(clsPublic.gUpdateInfo.localDllPath & "\" & strPrg & ".dll")
         Dim frm As Form = asm.CreateInstance(strPrg & "." & strPrg, True)
         frm.Tag = mFormCode
         fSysSet.gWriteUserFormLoginLog(True, mFormCode, frm.Text)
