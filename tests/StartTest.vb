@@ -13,6 +13,48 @@ Public Class StartTest
         Assert.Equal("用戶名或密碼錯誤!", MES.modMain.gLogin("admin", "wrong"))
     End Sub
 
+    ''' <summary>
+    ''' The first run: without AppSet.ini, Yes to the offer starts CntSvr.exe, which stays up with its window
+    ''' (here it is closed after a while, with the connection saved meanwhile); the start then goes on.
+    ''' </summary>
+    <Fact>
+    Public Sub FirstRunStartsCntSvr()
+        Start.Login()
+        Dim ini = Path.Combine(Application.StartupPath, "AppSet.ini")
+        Dim saved = File.ReadAllBytes(ini)
+        File.Delete(ini)
+        Dim upFor As Integer = 0
+        Dim watch As New Threading.Thread(
+            Sub()
+                For i = 1 To 300
+                    Threading.Thread.Sleep(100)
+                    Dim child As String = Nothing
+                    For Each d In Directory.GetDirectories("/proc")
+                        Try
+                            If File.ReadAllText(d & "/cmdline").Contains("CntSvr.exe") Then child = d
+                        Catch ex As Exception
+                        End Try
+                    Next
+                    If child Is Nothing Then
+                        If upFor > 0 Then Exit For Else Continue For
+                    End If
+                    upFor += 1
+                    If upFor = 80 Then
+                        File.WriteAllBytes(ini, saved)
+                        Process.GetProcessById(CInt(Path.GetFileName(child))).Kill()
+                    End If
+                Next
+            End Sub)
+        watch.Start()
+        Dim started As Boolean
+        Dim msgs = Ui.Run(Sub() started = MES.modMain.gStartUp(), DialogResult.Yes)
+        watch.Join()
+        If Not File.Exists(ini) Then File.WriteAllBytes(ini, saved)
+        Assert.Equal({"找不到數據庫連接設置,是否現在設置?"}, msgs)
+        Assert.True(upFor >= 80, "CntSvr ended after " & upFor / 10 & " s")
+        Assert.True(started)
+    End Sub
+
     ''' <summary>The main window's tree holds every screen (and H003, D003); each entry opens with its Tag.</summary>
     <Fact>
     Public Sub MenuOpensEveryScreen()

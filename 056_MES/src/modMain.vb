@@ -22,7 +22,7 @@ Public Module modMain
         fSysSet.gGetOSLocalInfo()
         If Not IO.File.Exists(Application.StartupPath & "\AppSet.ini") AndAlso _
            MsgBox("找不到數據庫連接設置,是否現在設置?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-            Process.Start(Application.StartupPath & "\CntSvr.exe").WaitForExit()
+            Process.Start(IO.Path.Combine(Application.StartupPath, "CntSvr.exe")).WaitForExit()
         End If
         fSysSet.gOpenStrSqlCnn()
         If Not fSysSet.gTestDBConnect() Then Return False
@@ -58,8 +58,15 @@ Public Module modMain
             .UserDeptName = dt.Rows(0)("c005_name").ToString.Trim
             .LoginTime = fSysSet.gGetServerDateTime()
             .CmpName = Environment.MachineName
-            .CmpIP = (From a In Net.Dns.GetHostAddresses(Net.Dns.GetHostName()) Where a.AddressFamily = Net.Sockets.AddressFamily.InterNetwork Select ip = a.ToString()).FirstOrDefault() & ""
-            .CmpMAC = (From n In Net.NetworkInformation.NetworkInterface.GetAllNetworkInterfaces() Select s = n.GetPhysicalAddress().ToString() Where s <> "" AndAlso s.Trim("0"c) <> "").FirstOrDefault() & ""
+            ' The first IPv4 address, and the first MAC address that is not all zeros.
+            .CmpIP = ""
+            For Each mAddr As Net.IPAddress In Net.Dns.GetHostAddresses(Net.Dns.GetHostName())
+                If mAddr.AddressFamily = Net.Sockets.AddressFamily.InterNetwork Then .CmpIP = mAddr.ToString : Exit For
+            Next
+            .CmpMAC = ""
+            For Each mNic As Net.NetworkInformation.NetworkInterface In Net.NetworkInformation.NetworkInterface.GetAllNetworkInterfaces()
+                If mNic.GetPhysicalAddress().ToString.Trim("0"c) <> "" Then .CmpMAC = mNic.GetPhysicalAddress().ToString : Exit For
+            Next
             .ProgramName = Application.ProductName
             .ProgramCompany = Application.CompanyName
         End With
