@@ -14,7 +14,7 @@ create function m_partner(code text, cat text) returns integer language sql as
 create function m_model(code text) returns integer language sql as $$ select c001 from tbl019 where c002 = code $$;
 
 ---------------------------------------------------------------- views
-create view v_t23 as select b.c001, a.c001::text c002_no, a.c002 || ' ' || coalesce(a.c003, '') c002_name,
+create view v_t23 as select b.c001, a.c002 c002_no, a.c002 || ' ' || coalesce(a.c003, '') c002_name,
   b.c003, b.c004, b.c005, b.c006, b.c007 from tbl020 a left join tbl023 b on b.c002 = a.c001::text;
 create view v_t25 as select a.*, m.c002 c002_no, m.c003 c002_name, m.c004 c002_cusname
   from tbl025 a left join tbl019 m on m.c001 = a.c002;
@@ -145,9 +145,8 @@ begin
 end $$;
 
 ---------------------------------------------------------------- C008 bad codes (codes are unique over all routes)
--- the route given by its id (the screen's tree key) or by its code (an import sheet), as the id text tbl023.c002 holds
-create function m_route(r text) returns text language sql as
-  $$ select coalesce((select c001 from tbl020 where c001::text = r), (select c001 from tbl020 where c002 = r))::text $$;
+-- the route given by its code (the screen's tree key, an import sheet), as the id text tbl023.c002 holds
+create function m_route(r text) returns text language sql as $$ select c001::text from tbl020 where c002 = r $$;
 create function usp_inserttbl023(p_c002 text, p_c003 text, p_c004 text, p_c005 text, p_c006 text, p_c007 integer,
   inout p_c001 integer default null, inout p_return text default null) language plpgsql as $$
 declare r text := m_route(p_c002);

@@ -51,6 +51,11 @@ Public Class MasterGridTest
             M.Save(frm)
             Assert.Equal("BAC", String.Concat(flow.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text.Last())))
             Assert.Equal("BAC", Value(sql))
+            ' A route disabled later has no node: C moved up passes B, the node shown above it.
+            Exec("update tbl020 set c011='0' where c002='R07A'")
+            Ui.Click(frm, "tlRefresh") : M.Find(frm, "txtC002", "M07")
+            flow.SelectedNode = flow.Nodes(route("C")) : Ui.Click(frm, "btnUp") : M.Save(frm)
+            Assert.Equal("CBA", Value(sql))
         End Using
     End Sub
 
@@ -155,7 +160,13 @@ Public Class MasterGridTest
             flow.SelectedNode = flow.Nodes(route("B")) : Ui.Click(frm, "btnDown")
             flow.SelectedNode = flow.Nodes(route("A")) : Ui.Click(frm, "btnDown")
             Assert.Equal("OK", M.Save(frm))
-            Assert.Equal("CAB", Value("select string_agg(r.c003, '' order by f.c004) from tbl021 f join tbl020 r on r.c001=f.c003 join tbl039 w on w.c001=f.c002 where f.c005='1' and w.c002='W32'"))
+            Dim sql = "select string_agg(r.c003, '' order by f.c004) from tbl021 f join tbl020 r on r.c001=f.c003 join tbl039 w on w.c001=f.c002 where f.c005='1' and w.c002='W32'"
+            Assert.Equal("CAB", Value(sql))
+            ' A route disabled later has no node: B moved up passes C, the node shown above it.
+            Exec("update tbl020 set c011='0' where c002='R32A'")
+            Ui.Click(frm, "tlRefresh") : M.Find(frm, "txtC002", "W32")
+            flow.SelectedNode = flow.Nodes(route("B")) : Ui.Click(frm, "btnUp") : M.Save(frm)
+            Assert.Equal("BCA", Value(sql))
         End Using
     End Sub
 End Class

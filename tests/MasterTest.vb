@@ -48,7 +48,10 @@ Public Class MasterTest
 
     <Fact>
     Public Sub C006_MaintainsRoutes()
+        Exec("insert into tbl020(c002,c003,c011) values('R06X','停用','0')")
         Using frm = Start.Open("C006")
+            ' Add after viewing a disabled route: the new route is not disabled.
+            M.Select(frm, M.Id("tbl020", "R06X"))
             Ui.Click(frm, "tlAddNew") : M.Fill(frm, "txtC002", "R06")
             Assert.Equal("請輸入名稱!", M.Save(frm))
             M.Fill(frm, "txtC003", "工藝06", "rdoC004_2", True, "txtC008", "0.1")
@@ -59,7 +62,7 @@ Public Class MasterTest
             Ui.Click(frm, "tlRefresh") : M.Select(frm, id) : Ui.Click(frm, "tlModify")
             M.Fill(frm, "txtC002", "R06B", "txtC003", "工藝06B") : M.Save(frm)
             ' A renamed route keeps its bad codes; deleting it removes them.
-            Assert.Equal("R06B 工藝06B E06", Value("select c002_name||' '||c003 from v_t23 where c002_no='" & id & "'"))
+            Assert.Equal("R06B 工藝06B E06", Value("select c002_name||' '||c003 from v_t23 where c002_no='R06B'"))
             M.Select(frm, id) : Ui.Click(frm, "tlDel", DialogResult.Yes)
             Assert.Equal("", M.Id("tbl020", "R06B") & Value("select c001 from tbl023 where c003='E06'"))
         End Using
@@ -72,16 +75,17 @@ Public Class MasterTest
         Using frm = Start.Open("C008")
             Ui.Click(frm, "tlAddNew")
             Assert.Equal("請確認工藝別!", M.Save(frm))
-            M.Select(frm, r) : M.Fill(frm, "txtC003", "E08", "txtC004", "短路")
+            M.Select(frm, "R08") : M.Fill(frm, "txtC003", "E08", "txtC004", "短路")
             Assert.Equal("OK", M.Save(frm))
-            M.Select(frm, M.Id("tbl020", "R08B")) : M.Fill(frm, "txtC003", "E08", "txtC004", "開路")
+            M.Select(frm, "R08B") : M.Fill(frm, "txtC003", "E08", "txtC004", "開路")
             Assert.Equal("編號[E08]已存在!", M.Save(frm))
             Dim id = Value("select c001 from tbl023 where c003='E08'")
-            Ui.Click(frm, "tlRefresh") : M.Select(frm, r, id) : Ui.Click(frm, "tlModify")
+            Ui.Click(frm, "tlRefresh") : M.Select(frm, "R08", id) : Ui.Click(frm, "tlModify")
             M.Fill(frm, "txtC004", "斷路") : M.Save(frm)
             Assert.Equal(r & " 斷路 1", Value("select concat_ws(' ',c002,c004,c006) from tbl023 where c001=" & id))
-            M.Select(frm, r, id) : Ui.Click(frm, "tlDel", DialogResult.Yes)
+            M.Select(frm, "R08", id) : Ui.Click(frm, "tlDel", DialogResult.Yes)
             Assert.Equal("", Value("select c001 from tbl023 where c001=" & id))
+            Assert.False(CType(Ui.Item(frm, "tvwResult"), TreeView).Nodes("R08").Nodes.ContainsKey(id))
         End Using
     End Sub
 
@@ -89,13 +93,16 @@ Public Class MasterTest
     Public Sub C008_ImportsBadCodesAndKeepsTheCodeChosen()
         Exec("insert into tbl020(c002,c003,c011) values('R08I','工藝08I','1')")
         Dim r = M.Id("tbl020", "R08I")
+        ' A route whose code is R08I's id: the sheet gives codes, so E08I2 goes under that route.
+        Exec("insert into tbl020(c002,c003,c011) values('" & r & "','工藝08J','1')")
         Exec("insert into tbl023(c002,c003,c004) values('" & r & "','E08I0','原有')")
-        Dim file = M.Xls({"route", "no", "name", "flag", "note"}, {"R08I", "E08I1", "匯入1", "是", ""}, {"R08I", "E08I2", "匯入2", "否", ""}, {"R08X", "E08I3", "", "", ""})
+        Dim file = M.Xls({"route", "no", "name", "flag", "note"}, {"R08I", "E08I1", "匯入1", "是", ""}, {r, "E08I2", "匯入2", "否", ""}, {"R08X", "E08I3", "", "", ""})
         Using frm = Start.Open("C008")
-            M.Select(frm, r, Value("select c001 from tbl023 where c003='E08I0'"))
+            M.Select(frm, "R08I", Value("select c001 from tbl023 where c003='E08I0'"))
             Assert.Equal({"OK", "OK", "工藝別[R08X]不存在!"}, M.Import(frm, file))
             Ui.Click(frm, "tlModify") : M.Fill(frm, "txtC004", "改名") : M.Save(frm)
-            Assert.Equal("E08I0改名0,E08I1匯入11,E08I2匯入20", Value("select string_agg(c003||c004||coalesce(c006,''), ',' order by c003) from tbl023 where c002='" & r & "'"))
+            Assert.Equal("E08I0改名0,E08I1匯入11", Value("select string_agg(c003||c004||coalesce(c006,''), ',' order by c003) from tbl023 where c002='" & r & "'"))
+            Assert.Equal("E08I2", Value("select c003 from tbl023 where c002='" & M.Id("tbl020", r) & "'"))
         End Using
     End Sub
 

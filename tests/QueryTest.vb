@@ -81,6 +81,15 @@ Public Class QueryTest
         Assert.Equal({"QQ"}, Col(Grid(f, "dgvScraper"), "刮刀編號"))
         Assert.Equal({"Q-0001"}, Col(Grid(f, "dgvPkg"), "箱號"))
         Assert.Equal({"2"}, Col(Grid(f, "dgvShipment"), "包裝數量"))
+        ' The export (its window shown, on the calling thread under Mono) holds every grid that has no export button of its own.
+        Dim before = IO.Directory.GetFiles(Application.StartupPath, "Exp*.xls")
+        Assert.Equal({"Save As"}, Click(f, "tlExport"))
+        Dim file = IO.Directory.GetFiles(Application.StartupPath, "Exp*.xls").Except(before).Single()
+        Dim book = New Microsoft.Office.Interop.Excel.Application().Workbooks.Open(file)
+        Assert.Equal(14, book.Worksheets.Count)
+        Dim sheets = Enumerable.Range(1, 14).Select(Function(i) CStr(book.Worksheets(i).Name)).ToList()
+        Assert.Empty({"工藝流程", "料棧表", "重工原裝箱資料"}.Except(sheets))
+        IO.File.Delete(file)
         For Each b In {"TinUse", "TinIsn", "SteelLst", "ScraperLst", "WoRepair", "WoRepairLst", "PkgLst", "Shipment", "ShipmentIsn"}
             Dim c As Control = Ui.Item(f, "btnFind" & b)
             Dim p = c   ' the button's tab pages come to the front, as the user opens them

@@ -8,9 +8,9 @@ Public Class ShopFloorPostTest
     <Fact>
     Public Sub H001_PostsOkAndNgWithBadCodes()
         Plant("HA", "0101", "0101")
-        ' Bad codes bound to a route, saved as C008 does: its import gives the route's code, its tree the route's id.
+        ' Bad codes bound to a route, saved as C008 does (by the route's code).
         Proc("usp_InsertTbl023", "@c002", "HA1", "@c003", "HAE2", "@c004", "開路", "@c005", "", "@c006", "1", "@c007", 1)
-        Proc("usp_InsertTbl023", "@c002", CStr(Rt("HA2")), "@c003", "HAE3", "@c004", "錯件", "@c005", "", "@c006", "1", "@c007", 1)
+        Proc("usp_InsertTbl023", "@c002", "HA2", "@c003", "HAE3", "@c004", "錯件", "@c005", "", "@c006", "1", "@c007", 1)
         Bind("H001", "HA1")
         Dim f = Show("H001")
         Enter(f, "txtC002", "HA0001")
@@ -95,7 +95,7 @@ Public Class ShopFloorPostTest
         f.Close()
     End Sub
 
-    ''' <summary>H002 posts with the paste alone; a jar that is not mixed yet cannot be opened.</summary>
+    ''' <summary>H002 posts with the paste alone, its usable-time countdown ends at 0; a jar that is not mixed yet cannot be opened.</summary>
     <Fact>
     Public Sub H002_PostsWithPasteOnly()
         Plant("HF", "0101")
@@ -109,6 +109,11 @@ Public Class ShopFloorPostTest
         Enter(f, "txtC002", "HF0001")
         Click(f, "btnOK")
         Assert.Equal("HFT", Value("select c009+isnull(c010,'') from tbl042 where c002='HF0001'"))
+        ' a tick that comes after the paste's usable time stops the countdown at 0
+        Ui.Item(f, "lblOpenTime").Tag = Format(Now.AddSeconds(-3), "yyyy-MM-dd HH:mm:ss")
+        f.GetType().GetMethod("TimerTin_Tick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
+        Assert.False(CType(Ui.Item(f, "TimerTin"), Timer).Enabled)
+        Assert.Equal("0", Text(f, "lblOpenTime"))
         f.Close()
     End Sub
 

@@ -132,10 +132,11 @@ Public Class ShopFloorTest
         Click(f, "btnBegin")
         Assert.Equal(Value("select c021 from tbl033 where c002='DA1'"), Text(f, "lblBegin"))
         Assert.True(CType(Ui.Item(f, "TimerEnd"), Timer).Enabled)
-        ' a tick that comes after the warming time (c015 2 h) has run out stops the countdown
+        ' a tick that comes after the warming time (c015 2 h) has run out stops the countdown at 0
         Ui.Item(f, "lblBegin").Text = Format(Now.AddHours(-2).AddSeconds(-3), "yyyy-MM-dd HH:mm:ss")
         f.GetType().GetMethod("TimerEnd_Tick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {Nothing, EventArgs.Empty})
         Assert.False(CType(Ui.Item(f, "TimerEnd"), Timer).Enabled)
+        Assert.Equal("0", Text(f, "lblEnd"))
         ' after c014 (1 h) the warming may end
         Exec($"update tbl033 set c021='{Format(Now.AddMinutes(-61), "yyyy-MM-dd HH:mm:ss")}' where c002='DA1'")
         Click(f, "tlRefresh")

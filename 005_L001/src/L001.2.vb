@@ -335,7 +335,7 @@ Partial Public Class L001
 
     Private Sub fFindReWork(Optional ByVal blnInit As Boolean = True)
         Dim mSql As String = "select CurrentRouteDes N'原工藝別',ReturnRouteDes N'重工工藝別',ReWorkRemark N'重工說明',ReWorkCrtUserName N'作業員',ReWorkCrtTime N'時間'" & _
-            " from v_t48 where Barcode =N'" & fSqlText(Me.txtIsn.Text.Trim) & "' order by ReWorkCrtTime"
+            " from v_t48 where Barcode =N'" & fSqlText(Me.txtIsn.Text.Trim) & "' order by ReWorkCrtUserName"
         If blnInit = True Then
             mSql = "select top 0 '' N'原工藝別','' N'重工工藝別','' N'重工說明','' N'作業員','' N'時間' "
         End If

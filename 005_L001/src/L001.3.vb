@@ -17,10 +17,10 @@ Partial Public Class L001
 
    Protected Overrides Sub fBasetlExportClick()
 
-      ' In VB, (10) is the upper bound, so this array holds 11 grids at indexes 0 to 10. Raise the
+      ' In VB, (13) is the upper bound, so this array holds 14 grids at indexes 0 to 13. Raise the
       ' bound when adding a grid, and fill every slot. The list grids are left out because each
       ' has its own export button.
-      Dim dgvAry(10) As DataGridView
+      Dim dgvAry(13) As DataGridView
 
       dgvAry(0) = dgvPass
       dgvAry(1) = dgvTin
@@ -33,6 +33,9 @@ Partial Public Class L001
       dgvAry(8) = dgvReWkIsn
       dgvAry(9) = dgvPkg
       dgvAry(10) = dgvShipment
+      dgvAry(11) = dgvMdlRoute
+      dgvAry(12) = dgvUpLoad
+      dgvAry(13) = dgvReWkPkg
 
       ' Every grid in the array goes into one export call.
       fSysSet.gExportDataGridViewToExcel(dgvAry, True)

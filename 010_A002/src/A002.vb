@@ -262,7 +262,7 @@ Public Class A002
 
     Protected Overrides Sub fBaseDeleteDataUpdateFormItems()
         sbInfo.Text = ""
-        tvwResult.Nodes.Remove(tvwResult.SelectedNode)
+        tvwResult.SelectedNode.Remove()
         txtC002.Text = ""
         fBaseClearItems()
         fBaseInitToolBar()

@@ -70,7 +70,7 @@ Public Class C006
 
     ''' <summary>
     ''' These are the defaults for a new entry: full inspection, rework on, no reposting, NG on, a
-    ''' 0.05 rate, 200 pieces and 2 hours. chkC011 is not touched here.
+    ''' 0.05 rate, 200 pieces, 2 hours and not disabled.
     ''' </summary>
     Protected Overrides Sub fBaseClearItems()
         txtC002.Text = ""
@@ -82,6 +82,7 @@ Public Class C006
         txtC008.Text = "0.05"
         txtC009.Text = 200
         txtC010.Text = 2
+        chkC011.Checked = False
     End Sub
 
     Protected Overrides Sub fBaseInit()

@@ -311,7 +311,7 @@ Public Class C008
 
     Protected Overrides Sub fBaseDeleteDataUpdateFormItems()
         sbInfo.Text = ""
-        tvwResult.Nodes.Remove(tvwResult.SelectedNode)
+        tvwResult.SelectedNode.Remove()
         txtC002.Text = ""
         fBaseClearItems()
         fBaseInitToolBar()

@@ -130,29 +130,36 @@ Public Class C007
         Dim lintI As Integer
         Dim ldrSelectedModelProcess As DataRow = Nothing
         Dim ldrNewModelProcess As DataRow
+        Dim ldrNeighbourModelProcess As DataRow = Nothing
+        ' The neighbour is the row of the node that the selected node has just passed in the tree
+        ' (below it after a move up, above it after a move down). Rows that have no node, such as
+        ' those of processes disabled later, are passed over.
+        Dim lstrNeighbour As String = tvwC002.Nodes(tvwC002.SelectedNode.Index + IIf(blnUp, 1, -1)).Name.Trim
 
         ldrNewModelProcess = Me.fDtModelProcess.NewRow
         For lintI = 0 To Me.fDtModelProcess.Rows.Count - 1
             If Me.fDtModelProcess.Rows(lintI).RowState <> DataRowState.Deleted Then
                 If Me.fDtModelProcess.Rows(lintI).Item("c003").ToString.Trim = tvwC002.SelectedNode.Name.ToString.Trim Then
                     ldrSelectedModelProcess = Me.fDtModelProcess.Rows(lintI)
-                    Exit For
+                End If
+                If Me.fDtModelProcess.Rows(lintI).Item("c003").ToString.Trim = lstrNeighbour Then
+                    ldrNeighbourModelProcess = Me.fDtModelProcess.Rows(lintI)
                 End If
             End If
         Next
 
         ' The copy is a new Added row and the original becomes Deleted, so the move is recorded as
-        ' a delete plus an insert. Deleted rows stay in Rows until changes are accepted, so lintI
-        ' counts them too.
+        ' a delete plus an insert. Deleted rows stay in Rows until changes are accepted.
         ldrNewModelProcess.ItemArray = ldrSelectedModelProcess.ItemArray
 
         If blnUp = True Then
-            ' Example: A,B,C with B at 1 gives B',A,B,C, and after the delete B',A,C.
-            Me.fDtModelProcess.Rows.InsertAt(ldrNewModelProcess, Me.fDtModelProcess.Rows.IndexOf(Me.fDtModelProcess.Select().TakeWhile(Function(r) r IsNot ldrSelectedModelProcess).Last()))
+            ' The copy goes before the neighbour. Example: A,B,C with B moved up gives B',A,B,C,
+            ' and after the delete B',A,C.
+            Me.fDtModelProcess.Rows.InsertAt(ldrNewModelProcess, Me.fDtModelProcess.Rows.IndexOf(ldrNeighbourModelProcess))
         Else
-            ' The copy goes after the next row that is not Deleted. Example: A,B,C with
-            ' B at 1 gives A,B,C,B', and after the delete A,C,B'.
-            Me.fDtModelProcess.Rows.InsertAt(ldrNewModelProcess, Me.fDtModelProcess.Rows.IndexOf(Me.fDtModelProcess.Select().SkipWhile(Function(r) r IsNot ldrSelectedModelProcess).ElementAt(1)) + 1)
+            ' The copy goes after the neighbour. Example: A,B,C with B moved down gives
+            ' A,B,C,B', and after the delete A,C,B'.
+            Me.fDtModelProcess.Rows.InsertAt(ldrNewModelProcess, Me.fDtModelProcess.Rows.IndexOf(ldrNeighbourModelProcess) + 1)
         End If
 
         ldrSelectedModelProcess.Delete()

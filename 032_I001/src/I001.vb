@@ -124,6 +124,11 @@ Public Class I001
         Dim vCount As Integer
         Dim vNewRow As DataRow
         Dim vOldRow As DataRow = Nothing
+        Dim vNextRow As DataRow = Nothing
+        ' The neighbour is the row of the node that the selected node has just passed in the tree
+        ' (below it after a move up, above it after a move down). Rows that have no node, such as
+        ' those of routes disabled later, are passed over.
+        Dim vNextName As String = tvwC002.Nodes(tvwC002.SelectedNode.Index + IIf(blnUp, 1, -1)).Name.Trim
         vCount = 0
         '新建一行
         vNewRow = fDtReWoProcess.NewRow
@@ -136,7 +141,10 @@ Public Class I001
                 tvwC002.SelectedNode.Name.ToString.Trim Then
                 '記錄尋找到的行
                 vOldRow = fDtReWoProcess.Rows(vCount)
-                Exit For
+            End If
+            If fDtReWoProcess.Rows(vCount).RowState <> DataRowState.Deleted AndAlso _
+                fDtReWoProcess.Rows(vCount).Item("c003").ToString.Trim = vNextName Then
+                vNextRow = fDtReWoProcess.Rows(vCount)
             End If
         Next
         ' The copy keeps every column, including c001, but is a new Added row, while Delete below
@@ -145,12 +153,12 @@ Public Class I001
         vNewRow.ItemArray = vOldRow.ItemArray
         '向上移動
         If blnUp Then
-            ' The copy goes before the previous row that is not Deleted. For A,B,C, moving B up
-            ' gives B',A,B,C, and deleting B leaves B',A,C.
-            fDtReWoProcess.Rows.InsertAt(vNewRow, fDtReWoProcess.Rows.IndexOf(fDtReWoProcess.Select().TakeWhile(Function(r) r IsNot vOldRow).Last()))
+            ' The copy goes before the neighbour. For A,B,C, moving B up gives B',A,B,C, and
+            ' deleting B leaves B',A,C.
+            fDtReWoProcess.Rows.InsertAt(vNewRow, fDtReWoProcess.Rows.IndexOf(vNextRow))
         Else
             '向下移動
-            fDtReWoProcess.Rows.InsertAt(vNewRow, fDtReWoProcess.Rows.IndexOf(fDtReWoProcess.Select().SkipWhile(Function(r) r IsNot vOldRow).ElementAt(1)) + 1)
+            fDtReWoProcess.Rows.InsertAt(vNewRow, fDtReWoProcess.Rows.IndexOf(vNextRow) + 1)
         End If
         '刪除舊行
         vOldRow.Delete()

@@ -413,6 +413,7 @@ Public Class D002
             End If
             If iSum <= 0 Then
                 TimerEnd.Enabled = False
+                lblEnd.Text = "0"
             End If
         Else
             ' The mixing deadline is the begin time plus c018 minutes. Hours are not computed, so

@@ -1103,11 +1103,12 @@ Public Class H002
         Dim dbMin As Double = (dbSecond - dbHour * 3600) \ 60
         Dim dbSec As Double = dbSecond - dbHour * 3600 - dbMin * 60
         Me.lblOpenTime.Text = Format(dbHour, "00") & ":" & Format(dbMin, "00") & ":" & Format(dbSec, "00")
-        ' The first tick at or past the end stops the timer and leaves that last value on the
-        ' label. Because fChkISNData requires TimerTin to be running, this also blocks posting
-        ' barcodes with this jar.
+        ' The first tick at or past the end stops the timer and shows 0 on the label. Because
+        ' fChkISNData requires TimerTin to be running, this also blocks posting barcodes with
+        ' this jar.
         If dbSecond <= 0 Then                  '倒計時為0,關閉定時器
             TimerTin.Enabled = False
+            Me.lblOpenTime.Text = "0"
         End If
     End Sub
 

@@ -1135,7 +1135,8 @@ Public Class clsPublic
     ''' <param name="useThreading">是否使用線程處理！</param>
     Public Function gExportDataListViewToExcel(ByVal lstView As ListView, ByVal hideLstCol As Integer, ByVal useThreading As Boolean) As Boolean
 
-        If useThreading Then
+        ' Under Mono a dialog on a second UI thread crashes the program (X11): the export runs on this thread there.
+        If useThreading AndAlso Type.GetType("Mono.Runtime") Is Nothing Then
             Try
                 fExpDataToExcelArgs.lstView = lstView
                 fExpDataToExcelArgs.lstViewHideColumns = hideLstCol
@@ -1239,7 +1240,8 @@ Public Class clsPublic
                                            ByVal useThreading As Boolean)
         If dgvResult.Rows.Count = 0 Then Exit Sub
         fExpDataToExcelArgs.dgvName = dgvResult
-        If useThreading Then
+        ' Under Mono a dialog on a second UI thread crashes the program (X11): the export runs on this thread there.
+        If useThreading AndAlso Type.GetType("Mono.Runtime") Is Nothing Then
             Try
                 fThread = New Thread(AddressOf fExportDgvDataToExcel)
                 fThread.SetApartmentState(System.Threading.ApartmentState.STA)
@@ -1305,7 +1307,8 @@ Public Class clsPublic
     Public Sub gExportDataGridViewToExcel(ByVal dgvResult() As DataGridView, _
                                           ByVal useThreading As Boolean)
         fExpDataToExcelArgs.dgvArrayName = dgvResult
-        If useThreading Then
+        ' Under Mono a dialog on a second UI thread crashes the program (X11): the export runs on this thread there.
+        If useThreading AndAlso Type.GetType("Mono.Runtime") Is Nothing Then
             Try
                 fThread = New Thread(AddressOf fExportArrayDgvDataToExcel)
                 fThread.SetApartmentState(System.Threading.ApartmentState.STA)
