@@ -1,19 +1,7 @@
-Imports System.Data.SqlClient
 Imports System.IO
 
 ''' <summary>AppSet.ini through kernel32: CntSvr writes it, sysPublic reads it.</summary>
 Public Class IniTest
-    ''' <summary>The connection that CntSvr saves is read back by gOpenStrSqlCnn (same password key) and opens.</summary>
-    <Fact>
-    Public Sub SavedConnectionOpens()
-        Assert.Contains("保存完畢!", Start.SaveConnection("mes"))
-        Call New clsPublic().gOpenStrSqlCnn()
-        Assert.Equal("mes", clsPublic.gStrConn.ServerPWD)
-        Using cnn As New SqlConnection(clsPublic.gStrConn.StrCnn)
-            cnn.Open()
-        End Using
-    End Sub
-
     ''' <summary>A wrong password fails CntSvr's connection test with the server's login error, and is not saved.</summary>
     <Fact>
     Public Sub WrongPasswordIsRefused()

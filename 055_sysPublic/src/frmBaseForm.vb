@@ -11,6 +11,9 @@ Imports CrystalDecisions.CrystalReports.Engine
 Public Class frmBaseForm
     Dim fThread As System.Threading.Thread
     Dim fSysSet As New clsPublic
+    ' Under Mono, the edit that ended in a grid's new row, to be ended again (fMonoGrid_CellLeave).
+    Dim fMonoEndEdit As DataGridViewCellEventArgs
+    Dim fMonoEndEditGrid As DataGridView
     '更新報表系統
     Private Sub fUpdateRptSystem()
         '建立網路聯結
@@ -389,59 +392,54 @@ Public Class frmBaseForm
     ''' cell neither shows nor commits the item's value: these handlers do as .NET does.
     ''' </summary>
     Private Sub fMonoGrid(ByVal dgv As DataGridView)
-        Dim pending As DataGridViewCellEventArgs = Nothing
-        ' The Delete key: each selected row is asked for before Mono removes it; a refused one is unselected and so kept.
-        AddHandler dgv.KeyDown, Sub(s, e)
-                                    If e.KeyCode <> Keys.Delete OrElse Not dgv.AllowUserToDeleteRows Then Exit Sub
-                                    For Each r In dgv.SelectedRows.Cast(Of DataGridViewRow).Where(Function(x) Not x.IsNewRow).ToList()
-                                        Dim a As New DataGridViewRowCancelEventArgs(r)
-                                        fRaise(dgv, "OnUserDeletingRow", a)
-                                        If a.Cancel Then r.Selected = False
-                                    Next
-                                End Sub
-        ' Entering the new row asks for its default values.
-        AddHandler dgv.RowEnter, Sub(s, e) If e.RowIndex = dgv.NewRowIndex Then fRaise(dgv, "OnDefaultValuesNeeded", New DataGridViewRowEventArgs(dgv.Rows(e.RowIndex)))
-        ' An edit that ended in the new row ends again once Mono has made it a row (the cell is left then).
-        AddHandler dgv.CellEndEdit, Sub(s, e) pending = If(e.RowIndex = dgv.NewRowIndex, e, Nothing)
-        AddHandler dgv.CellLeave, Sub(s, e)
-                                      If pending Is Nothing OrElse e.RowIndex = dgv.NewRowIndex Then Exit Sub
-                                      Dim a = pending : pending = Nothing : fRaise(dgv, "OnCellEndEdit", a)
-                                  End Sub
-        For Each col In dgv.Columns.OfType(Of DataGridViewComboBoxColumn)()
-            col.CellTemplate = New MonoComboCell
+        AddHandler dgv.KeyDown, AddressOf fMonoGrid_KeyDown
+        AddHandler dgv.RowEnter, AddressOf fMonoGrid_RowEnter
+        AddHandler dgv.CellEndEdit, AddressOf fMonoGrid_CellEndEdit
+        AddHandler dgv.CellLeave, AddressOf fMonoGrid_CellLeave
+        For Each col As DataGridViewColumn In dgv.Columns
+            If TypeOf col Is DataGridViewComboBoxColumn Then col.CellTemplate = New clsMonoComboCell
         Next
     End Sub
 
-    Private Shared Sub fRaise(ByVal dgv As DataGridView, ByVal name As String, ByVal e As EventArgs)
-        GetType(DataGridView).GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(dgv, {e})
+    ' The Delete key: each selected row is asked for before Mono removes it; a refused one is unselected and so kept.
+    Private Sub fMonoGrid_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+        Dim dgv As DataGridView = sender
+        Dim mRows As New List(Of DataGridViewRow)
+        If e.KeyCode <> Keys.Delete OrElse Not dgv.AllowUserToDeleteRows Then Exit Sub
+        For Each mRow As DataGridViewRow In dgv.SelectedRows
+            If Not mRow.IsNewRow Then mRows.Add(mRow)
+        Next
+        For Each mRow As DataGridViewRow In mRows
+            Dim mArgs As New DataGridViewRowCancelEventArgs(mRow)
+            fRaise(dgv, "OnUserDeletingRow", mArgs)
+            If mArgs.Cancel Then mRow.Selected = False
+        Next
     End Sub
 
-    ''' <summary>A combo cell that shows the item's text for its value and commits the chosen item's value, as .NET's does.</summary>
-    Private Class MonoComboCell
-        Inherits DataGridViewComboBoxCell
+    ' Entering the new row asks for its default values.
+    Private Sub fMonoGrid_RowEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+        Dim dgv As DataGridView = sender
+        If e.RowIndex = dgv.NewRowIndex Then fRaise(dgv, "OnDefaultValuesNeeded", New DataGridViewRowEventArgs(dgv.Rows(e.RowIndex)))
+    End Sub
 
-        Private Function fFind(ByVal v As Object, ByVal fromMember As String, ByVal toMember As String) As Object
-            If v Is Nothing OrElse Not TypeOf DataSource Is System.ComponentModel.IListSource OrElse fromMember = "" OrElse toMember = "" Then Return v
-            For Each o In CType(DataSource, System.ComponentModel.IListSource).GetList()
-                Dim p = System.ComponentModel.TypeDescriptor.GetProperties(o)
-                If p(fromMember).GetValue(o) & "" = v & "" Then Return p(toMember).GetValue(o)
-            Next
-            Return v
-        End Function
+    ' An edit that ended in the new row ends again once Mono has made it a row (the cell is left then).
+    Private Sub fMonoGrid_CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+        Dim dgv As DataGridView = sender
+        fMonoEndEditGrid = dgv
+        fMonoEndEdit = IIf(e.RowIndex = dgv.NewRowIndex, e, Nothing)
+    End Sub
 
-        Protected Overrides Function GetFormattedValue(ByVal value As Object, ByVal rowIndex As Integer, ByRef cellStyle As DataGridViewCellStyle, ByVal valueTypeConverter As System.ComponentModel.TypeConverter, ByVal formattedValueTypeConverter As System.ComponentModel.TypeConverter, ByVal context As DataGridViewDataErrorContexts) As Object
-            Return MyBase.GetFormattedValue(fFind(value, ValueMember, DisplayMember), rowIndex, cellStyle, valueTypeConverter, formattedValueTypeConverter, context)
-        End Function
+    Private Sub fMonoGrid_CellLeave(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+        Dim dgv As DataGridView = sender
+        Dim mArgs As DataGridViewCellEventArgs = fMonoEndEdit
+        If mArgs Is Nothing OrElse dgv IsNot fMonoEndEditGrid OrElse e.RowIndex = dgv.NewRowIndex Then Exit Sub
+        fMonoEndEdit = Nothing
+        fRaise(dgv, "OnCellEndEdit", mArgs)
+    End Sub
 
-        ' Mono parses the text with the old value's type (an id fails): the text is kept, and SetValue maps it.
-        Public Overrides Function ParseFormattedValue(ByVal formattedValue As Object, ByVal cellStyle As DataGridViewCellStyle, ByVal formattedValueTypeConverter As System.ComponentModel.TypeConverter, ByVal valueTypeConverter As System.ComponentModel.TypeConverter) As Object
-            Return formattedValue
-        End Function
-
-        Protected Overrides Function SetValue(ByVal rowIndex As Integer, ByVal value As Object) As Boolean
-            Return MyBase.SetValue(rowIndex, If(IsInEditMode, fFind(value, DisplayMember, ValueMember), value))
-        End Function
-    End Class
+    Private Shared Sub fRaise(ByVal dgv As DataGridView, ByVal name As String, ByVal e As EventArgs)
+        GetType(DataGridView).GetMethod(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(dgv, New Object() {e})
+    End Sub
 
     Protected Overridable Sub tlAddNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlAddNew.Click
         sbInfo.Text = ""

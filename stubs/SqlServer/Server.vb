@@ -6,11 +6,11 @@
 '
 ' Login: the LOGIN7 user, password and database open a PostgreSQL connection as that role to that database; a wrong
 ' password or an unknown database fails as a SQL Server login error. Windows (trusted/SSPI) logins are refused.
-' At login, a database that lacks this version of the helper objects of tsql.sql (schema "tsql": getdate(), len(),
-' datediff(), conv(), text + text, text = int, bit = 1, ...) gets them (the role needs CREATE on the database, e.g. as
+' At login, a database that lacks this version of the helper objects of tsql.sql (schema "tsql": getdate(), db_name(),
+' conv(), text + text, text = int, bit = 1, ...) gets them (the role needs CREATE on the database, e.g. as
 ' its owner), and "tsql" is appended to the session's search_path. The T-SQL is rewritten token by token (TSql.vb);
 ' parameters travel as untyped literals, so PostgreSQL converts them as it converts quoted literals; LIKE is ILIKE.
-' Server level: each session has its own PostgreSQL backend (no pooling), whose pid is its spid (@@SPID, KILL,
+' Server level: each session has its own PostgreSQL backend (no pooling), whose pid is its spid (KILL,
 ' master..sysprocesses); master..sysdatabases lists the databases (dbid = oid, db_id()); db..sysfiles gives made-up
 ' .mdf/.ldf paths; CREATE DATABASE makes a database owned by the login (the role needs CREATEDB). A backup file is a
 ' pg_dump custom-format archive (pg_dump -Fc): RESTORE FILELISTONLY reads it with pg_restore -l; RESTORE DATABASE drops
@@ -92,7 +92,6 @@ Public Class Session
     Private attn As Boolean
     Private buf As New MemoryStream, w As New BinaryWriter(buf, Encoding.Unicode)
     Private lastDone As Long = -1
-    Private ReadOnly prepared As New Dictionary(Of Integer, String)
 
     Sub New(c As TcpClient, id As Integer)
         cli = c : ns = c.GetStream() : spid = id : c.NoDelay = True
@@ -345,7 +344,7 @@ Public Class Session
             If attn Then Exit For
             Dim mark = buf.Position
             Try
-                Dim s = TSql.Translate(toks, idx, first, lastCount)
+                Dim s = TSql.Translate(toks, idx, first)
                 first = False
                 Select Case s.Kind
                     Case "set"
@@ -690,14 +689,6 @@ Public Class Session
                     Case "10", "sp_executesql"
                         RunBatch(CStr(prms(0).Value), prms.Skip(2).ToList(), True)
                         rets = prms.Skip(2).Where(Function(x) x.IsOut).ToList()
-                    Case "11", "13", "sp_prepare", "sp_prepexec"
-                        Dim h = prepared.Count + 1 : prepared(h) = CStr(prms(2).Value)
-                        prms(0).Value = h : rets.Add(prms(0))
-                        If procId = 13 OrElse lname = "sp_prepexec" Then RunBatch(prepared(h), prms.Skip(3).ToList(), True)
-                    Case "12", "sp_execute"
-                        RunBatch(prepared(CInt(prms(0).Value)), prms.Skip(1).ToList(), True)
-                    Case "15", "sp_unprepare"
-                        prepared.Remove(CInt(prms(0).Value))
                     Case Else
                         If TraceOn Then Console.Error.WriteLine(spid & "> exec " & name & " " & String.Join(", ", prms.Select(Function(x) x.Name & "=" & TextOf(x.Value))))
                         status = CallProc(name, prms.Select(Function(x) New Object() {x.Name, Nothing, x}).ToList(), New List(Of Prm), outs)

@@ -147,14 +147,13 @@ Public Class TSql
     Private ReadOnly prm As Func(Of String, Integer)
     Private ReadOnly st As New Stmt
     Private ReadOnly aliases As New Dictionary(Of String, String)
-    Public RowCount As Long
 
     Sub New(toks As List(Of Tok), paramIndex As Func(Of String, Integer))
         tx = toks : prm = paramIndex
     End Sub
 
-    Public Shared Function Translate(toks As List(Of Tok), paramIndex As Func(Of String, Integer), first As Boolean, rowCount As Long) As Stmt
-        Dim x As New TSql(toks, paramIndex) With {.RowCount = rowCount}
+    Public Shared Function Translate(toks As List(Of Tok), paramIndex As Func(Of String, Integer), first As Boolean) As Stmt
+        Dim x As New TSql(toks, paramIndex)
         Dim s = x.st, t0 = toks(0)
         s.Verb = t0.T.ToUpperInvariant
         Select Case s.Verb
@@ -277,19 +276,11 @@ Public Class TSql
                 Case TK.Num
                     o.Add(If(u.StartsWith("0X"), "'\x" & t.T.Substring(2) & "'::bytea", t.T)) : prevEnd = True
                 Case TK.Var
-                    Select Case u
-                        Case "@@IDENTITY" : o.Add("tsql.identity()")
-                        Case "@@ROWCOUNT" : o.Add(RowCount.ToString)
-                        Case "@@VERSION" : o.Add("version()")
-                        Case "@@SPID" : o.Add("pg_backend_pid()")
-                        Case "@@TRANCOUNT", "@@ERROR" : o.Add("0")
-                        Case Else
-                            Dim k = prm(t.T)
-                            If k < 0 Then Throw New TSqlError(137, "Must declare the scalar variable """ & t.T & """.")
-                            Dim p = st.Pars.IndexOf(k)
-                            If p < 0 Then st.Pars.Add(k) : p = st.Pars.Count - 1
-                            o.Add("$" & (p + 1))
-                    End Select
+                    Dim k = prm(t.T)
+                    If k < 0 Then Throw New TSqlError(137, "Must declare the scalar variable """ & t.T & """.")
+                    Dim p = st.Pars.IndexOf(k)
+                    If p < 0 Then st.Pars.Add(k) : p = st.Pars.Count - 1
+                    o.Add("$" & (p + 1))
                     prevEnd = True
                 Case TK.Str
                     If afterAs OrElse (selList AndAlso prevEnd) Then
@@ -341,7 +332,6 @@ Public Class TSql
                         Dim j = Match(i + 1)
                         Select Case u
                             Case "ISNULL" : o.Add("coalesce")
-                            Case "SCOPE_IDENTITY", "IDENT_CURRENT" : o.Add("tsql.identity()") : i = j + 1 : prevEnd = True : Continue While
                             Case "CONVERT", "CAST"
                                 Dim ts, te, ea, eb As Integer, sty As String = Nothing
                                 If u = "CAST" Then
@@ -360,12 +350,6 @@ Public Class TSql
                                 Dim isChar As Boolean, ty = MapType(ts, te, isChar), ex = Run(ea, eb)
                                 o.Add(If(isChar AndAlso u = "CONVERT", "CAST(tsql.conv(" & ex & "," & If(sty, "0") & ") AS " & ty & ")", "CAST(" & ex & " AS " & ty & ")"))
                                 i = j + 1 : prevEnd = True : Continue While
-                            Case "DATEADD", "DATEDIFF", "DATEPART", "DATENAME"
-                                If i + 3 < j AndAlso tx(i + 2).K = TK.Word Then
-                                    o.Add(u.ToLowerInvariant & "('" & tx(i + 2).T.ToLowerInvariant & "'" & Run(i + 3, j) & ")")
-                                    i = j + 1 : prevEnd = True : Continue While
-                                End If
-                                o.Add(u.ToLowerInvariant)
                             Case Else : o.Add(Tbl(i))
                         End Select
                         prevEnd = False

@@ -15,7 +15,6 @@ BEGIN
   END LOOP;
 END$$;
 CREATE OR REPLACE FUNCTION tsql.getdate() RETURNS timestamp LANGUAGE sql STABLE AS 'SELECT localtimestamp(3)';
-CREATE OR REPLACE FUNCTION tsql.getutcdate() RETURNS timestamp LANGUAGE sql STABLE AS $$SELECT (now() AT TIME ZONE 'utc')::timestamp(3)$$;
 CREATE OR REPLACE FUNCTION tsql.db_name() RETURNS text LANGUAGE sql STABLE AS 'SELECT current_database()::text';
 -- server catalog (master..sysdatabases, sysprocesses, <db>..sysfiles) and KILL; spids are backend pids, dbids oids
 CREATE OR REPLACE FUNCTION tsql.db_id(text DEFAULT current_database()) RETURNS int LANGUAGE sql STABLE AS 'SELECT oid::int FROM pg_database WHERE datname = $1';
@@ -45,43 +44,6 @@ BEGIN
   RETURN QUERY SELECT c.relname::text, c.oid::int FROM pg_class c WHERE c.relnamespace = 'tempdb'::regnamespace AND c.relkind = 'r';
 END$$;
 CREATE OR REPLACE VIEW tempdb.sysobjects AS SELECT name, id, 'U'::text AS xtype, 'U'::text AS type FROM tsql.temps();
-CREATE OR REPLACE FUNCTION tsql.len(text) RETURNS int LANGUAGE sql IMMUTABLE AS $$SELECT length(rtrim($1, ' '))$$;
-CREATE OR REPLACE FUNCTION tsql.charindex(text, text, int DEFAULT 1) RETURNS int LANGUAGE sql IMMUTABLE AS
-  'SELECT CASE WHEN strpos(substr($2, greatest($3, 1)), $1) = 0 THEN 0 ELSE strpos(substr($2, greatest($3, 1)), $1) + greatest($3, 1) - 1 END';
-CREATE OR REPLACE FUNCTION tsql.space(int) RETURNS text LANGUAGE sql IMMUTABLE AS $$SELECT repeat(' ', $1)$$;
-CREATE OR REPLACE FUNCTION tsql.newid() RETURNS uuid LANGUAGE sql VOLATILE AS 'SELECT gen_random_uuid()';
-CREATE OR REPLACE FUNCTION tsql.year(timestamp) RETURNS int LANGUAGE sql IMMUTABLE AS 'SELECT extract(year FROM $1)::int';
-CREATE OR REPLACE FUNCTION tsql.month(timestamp) RETURNS int LANGUAGE sql IMMUTABLE AS 'SELECT extract(month FROM $1)::int';
-CREATE OR REPLACE FUNCTION tsql.day(timestamp) RETURNS int LANGUAGE sql IMMUTABLE AS 'SELECT extract(day FROM $1)::int';
-CREATE OR REPLACE FUNCTION tsql.identity() RETURNS numeric LANGUAGE plpgsql VOLATILE AS
-  'BEGIN RETURN lastval(); EXCEPTION WHEN others THEN RETURN NULL; END';
-CREATE OR REPLACE FUNCTION tsql.unit(text) RETURNS text LANGUAGE sql IMMUTABLE AS $$
-  SELECT CASE lower($1) WHEN 'yy' THEN 'year' WHEN 'yyyy' THEN 'year' WHEN 'qq' THEN 'quarter' WHEN 'q' THEN 'quarter'
-    WHEN 'mm' THEN 'month' WHEN 'm' THEN 'month' WHEN 'wk' THEN 'week' WHEN 'ww' THEN 'week' WHEN 'dd' THEN 'day' WHEN 'd' THEN 'day'
-    WHEN 'dy' THEN 'day' WHEN 'y' THEN 'day' WHEN 'dayofyear' THEN 'day' WHEN 'dw' THEN 'day' WHEN 'weekday' THEN 'day'
-    WHEN 'hh' THEN 'hour' WHEN 'mi' THEN 'minute' WHEN 'n' THEN 'minute' WHEN 'ss' THEN 'second' WHEN 's' THEN 'second'
-    WHEN 'ms' THEN 'millisecond' ELSE lower($1) END$$;
-CREATE OR REPLACE FUNCTION tsql.dateadd(text, numeric, timestamp) RETURNS timestamp LANGUAGE sql IMMUTABLE AS $$
-  SELECT CASE tsql.unit($1) WHEN 'quarter' THEN $3 + make_interval(months => 3 * $2::int)
-    ELSE $3 + ($2 || ' ' || tsql.unit($1))::interval END$$;
-CREATE OR REPLACE FUNCTION tsql.datediff(text, timestamp, timestamp) RETURNS int LANGUAGE sql IMMUTABLE AS $$
-  SELECT CASE tsql.unit($1)
-    WHEN 'year' THEN extract(year FROM $3) - extract(year FROM $2)
-    WHEN 'quarter' THEN (extract(year FROM $3) - extract(year FROM $2)) * 4 + extract(quarter FROM $3) - extract(quarter FROM $2)
-    WHEN 'month' THEN (extract(year FROM $3) - extract(year FROM $2)) * 12 + extract(month FROM $3) - extract(month FROM $2)
-    WHEN 'week' THEN (date_trunc('week', $3 + interval '1 day')::date - date_trunc('week', $2 + interval '1 day')::date) / 7
-    WHEN 'day' THEN $3::date - $2::date
-    WHEN 'hour' THEN floor(extract(epoch FROM date_trunc('hour', $3) - date_trunc('hour', $2)) / 3600)
-    WHEN 'minute' THEN floor(extract(epoch FROM date_trunc('minute', $3) - date_trunc('minute', $2)) / 60)
-    WHEN 'second' THEN floor(extract(epoch FROM date_trunc('second', $3) - date_trunc('second', $2)))
-    ELSE floor(extract(epoch FROM $3 - $2) * 1000) END::int$$;
-CREATE OR REPLACE FUNCTION tsql.datepart(text, timestamp) RETURNS int LANGUAGE sql IMMUTABLE AS $$
-  SELECT CASE WHEN lower($1) IN ('dw', 'weekday') THEN extract(dow FROM $2) + 1
-    WHEN lower($1) IN ('dy', 'y', 'dayofyear') THEN extract(doy FROM $2)
-    ELSE extract(field FROM $2) END::int FROM (SELECT tsql.unit($1) AS field) u$$;
-CREATE OR REPLACE FUNCTION tsql.datename(text, timestamp) RETURNS text LANGUAGE sql IMMUTABLE AS $$
-  SELECT CASE WHEN tsql.unit($1) = 'month' THEN trim(to_char($2, 'Month'))
-    WHEN lower($1) IN ('dw', 'weekday') THEN trim(to_char($2, 'Day')) ELSE tsql.datepart($1, $2)::text END$$;
 -- CONVERT(char type, x, style): x as text in the SQL Server style
 CREATE OR REPLACE FUNCTION tsql.conv(timestamp, int) RETURNS text LANGUAGE sql IMMUTABLE AS $$
   SELECT to_char($1, CASE $2 WHEN 120 THEN 'YYYY-MM-DD HH24:MI:SS' WHEN 20 THEN 'YYYY-MM-DD HH24:MI:SS'
@@ -89,14 +51,6 @@ CREATE OR REPLACE FUNCTION tsql.conv(timestamp, int) RETURNS text LANGUAGE sql I
     WHEN 23 THEN 'YYYY-MM-DD' WHEN 111 THEN 'YYYY/MM/DD' WHEN 11 THEN 'YY/MM/DD' WHEN 112 THEN 'YYYYMMDD' WHEN 12 THEN 'YYMMDD'
     WHEN 102 THEN 'YYYY.MM.DD' WHEN 101 THEN 'MM/DD/YYYY' WHEN 1 THEN 'MM/DD/YY' WHEN 103 THEN 'DD/MM/YYYY' WHEN 110 THEN 'MM-DD-YYYY'
     WHEN 108 THEN 'HH24:MI:SS' WHEN 8 THEN 'HH24:MI:SS' WHEN 114 THEN 'HH24:MI:SS:MS' ELSE 'Mon FMDD YYYY FMHH12:MIAM' END)$$;
-CREATE OR REPLACE FUNCTION tsql.conv(date, int) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT tsql.conv($1::timestamp, $2)';
-CREATE OR REPLACE FUNCTION tsql.conv(text, int) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT $1';
-CREATE OR REPLACE FUNCTION tsql.conv(int, int) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT $1::text';
-CREATE OR REPLACE FUNCTION tsql.conv(bigint, int) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT $1::text';
-CREATE OR REPLACE FUNCTION tsql.conv(numeric, int) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT $1::text';
-CREATE OR REPLACE FUNCTION tsql.conv(double precision, int) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT $1::text';
-CREATE OR REPLACE FUNCTION tsql.conv(boolean, int) RETURNS text LANGUAGE sql IMMUTABLE AS $$SELECT CASE WHEN $1 THEN '1' ELSE '0' END$$;
-CREATE OR REPLACE FUNCTION tsql.conv(uuid, int) RETURNS text LANGUAGE sql IMMUTABLE AS 'SELECT upper($1::text)';
 -- operators: '+' joins strings; strings and numbers compare as numbers; bit compares with 1/0; date + days
 CREATE OR REPLACE FUNCTION tsql.eq(text, int) RETURNS boolean LANGUAGE sql IMMUTABLE AS 'SELECT $1::numeric = $2';
 CREATE OR REPLACE FUNCTION tsql.ne(text, int) RETURNS boolean LANGUAGE sql IMMUTABLE AS 'SELECT $1::numeric <> $2';
