@@ -10,6 +10,7 @@ Public Class C002
     Private Sub fUpdateTvwResultTag()
         With tvwResult
             .Nodes(.Tag.ToString().Trim()).Text = txtC002.Text.Trim() + " " + txtC003.Text.Trim()
+            .Nodes(.Tag.ToString().Trim()).ImageIndex = IIf(chkC004.Checked = True, 3, 0)
             ' Checked box is stored as 0 and unchecked as 1, matching the "0"/"1" sent as @c004.
             .Nodes(.Tag.ToString().Trim()).Tag = .Tag.ToString().Trim() + Chr(176) + _
                                                  txtC002.Text.Trim() + Chr(176) + _
@@ -51,6 +52,7 @@ Public Class C002
             Next
             tvwResult.ExpandAll()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
         Finally
             dt = Nothing
             Cursor = Cursors.Default
@@ -162,7 +164,8 @@ Public Class C002
             sbInfo.Text = ex.Message.ToString.Trim()
             Return False
         Finally
-
+            If clsConn IsNot Nothing Then clsConn.Close()
+            mySqlCmd.Dispose()
         End Try
     End Function
     Protected Overrides Function fBaseDeleteData() As Boolean
@@ -188,6 +191,9 @@ Public Class C002
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim()
             Return False
+        Finally
+            If clsConn IsNot Nothing Then clsConn.Close()
+            mySqlCmd.Dispose()
         End Try
     End Function
     Protected Overrides Sub fBaseSaveAddNewUpdateFormItems()
