@@ -69,6 +69,9 @@ Public Class I003
         Catch ex As Exception
             Me.sbInfo.Text = ex.Message.ToString.Trim
             Return False
+        Finally
+            cmd.Dispose()
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
     End Function
     Private Sub fAddList()
@@ -136,6 +139,7 @@ Public Class I003
                 .DataSource = dt
             End With
         Catch ex As Exception
+            Me.sbInfo.Text = ex.Message
         Finally
             dt = Nothing
         End Try
@@ -151,6 +155,7 @@ Public Class I003
                 .DataSource = dt
             End With
         Catch ex As Exception
+            Me.sbInfo.Text = ex.Message
         Finally
             dt = Nothing
         End Try
