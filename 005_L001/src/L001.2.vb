@@ -17,12 +17,12 @@ Partial Public Class L001
         Dim tblResult As New DataTable
         Try
             ' Unbinding before the query means a failed query leaves the grid empty instead of
-            ' still showing rows from the previous barcode. Errors are not reported from here.
+            ' still showing rows from the previous barcode. Errors are shown in the status bar.
             dgvResult.DataSource = Nothing
             fSysSet.gExecuteDT(mSql, tblResult)
             dgvResult.DataSource = tblResult
         Catch ex As Exception
-
+            sbInfo.Text = ex.Message.ToString.Trim
         End Try
     End Sub
 
