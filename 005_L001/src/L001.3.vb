@@ -9,6 +9,7 @@ Partial Public Class L001
          Me.Cursor = Cursors.WaitCursor
          fFindData()
       Catch ex As Exception
+         MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
       Finally
          Me.Cursor = Cursors.Default
