@@ -152,6 +152,7 @@ Public Class C001
             Return IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If mConn IsNot Nothing Then mConn.Close()
             Return False
         End Try
     End Function
@@ -182,6 +183,7 @@ Public Class C001
             Return IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If mConn IsNot Nothing Then mConn.Close()
             Return False
         End Try
     End Function
