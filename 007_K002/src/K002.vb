@@ -50,6 +50,8 @@ Public Class K002
             Next
             txtC005Qty.Text = txtC005Qty.Tag
         Catch ex As Exception
+            sbInfo.Text = ex.Message.ToString.Trim
+            txtC002.Text = ""
         End Try
     End Sub
     ''' <summary>
@@ -131,6 +133,11 @@ Public Class K002
             txtPallet.Focus()
             Return False
         End If
+        Call fClearListItems()
+        If Not fExistsPkgInfo() Then
+            txtPkgNo.Focus()
+            Return False
+        End If
         ' Rejects a carton that would push the order past its quantity. For example, an order of
         ' 100 with 90 shipped and a 12-piece carton gives 102 > 100, so it is refused. Val treats
         ' an empty box as 0.
@@ -171,6 +178,11 @@ Public Class K002
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
             Return False
+        Finally
+            SqlCmd.Dispose()
+            If SqlConn IsNot Nothing Then
+                SqlConn.Dispose()
+            End If
         End Try
     End Function
     ''' <summary>
