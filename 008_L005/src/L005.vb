@@ -6,14 +6,14 @@ Public Class L005
     Dim fSysLoad As New clsLoadDataItems
     '功能：数据装载
     Private Sub fSetDataGridViewDataSource(ByVal mSql As String, ByVal dgvResult As DataGridView)
-        ' The grid is unbound before the query runs. If the query throws, the error is swallowed
-        ' and the grid stays empty, not showing old rows.
+        ' The grid is unbound before the query runs. If the query throws, the error is passed
+        ' to the caller and the grid stays empty, not showing old rows.
         Dim fdtTemp As New DataTable
         Try
             dgvResult.DataSource = Nothing
             fSysSet.gExecuteDT(mSql, fdtTemp)
             dgvResult.DataSource = fdtTemp
-        Catch ex As Exception : End Try
+        Catch ex As Exception : Throw : End Try
     End Sub
 
     ''' <summary>
