@@ -13,6 +13,7 @@ Public Class A002
     Private Sub fUpdateTvwResultTag()
         With tvwResult.Nodes(txtC002.Tag.ToString.Trim)
             .Nodes(tvwResult.Tag.ToString.Trim).Text = txtC003.Text.Trim & " " & txtC004.Text.Trim
+            .Nodes(tvwResult.Tag.ToString.Trim).ImageIndex = IIf(chkC007.Checked, 3, 1)
             .Nodes(tvwResult.Tag.ToString.Trim).Tag = tvwResult.Tag.ToString.Trim & Chr(176) & txtC002.Tag.Trim & Chr(176) & txtC002.Text.Trim & Chr(176) & _
                    txtC003.Text.Trim & Chr(176) & txtC004.Text.Trim & Chr(176) & txtC005.Text.Trim & Chr(176) & _
                    txtC006.Text.Trim & Chr(176) & IIf(chkC007.Checked, 0, 1) & Chr(176) & IIf(cboC010.SelectedIndex = -1, 0, cboC010.SelectedValue)
@@ -56,7 +57,7 @@ Public Class A002
                             dtbChild.Rows(intI)("sC004").ToString.Trim & Chr(176) & _
                             dtbChild.Rows(intI)("sC005").ToString.Trim & Chr(176) & _
                             dtbChild.Rows(intI)("sC006").ToString.Trim & Chr(176) & _
-                            dtbChild.Rows(intI)("sC007").ToString.Trim & Chr(176) & _
+                            CStr(intChild) & Chr(176) & _
                             dtbChild.Rows(intI)("sC010").ToString.Trim
 
                     End With
@@ -198,6 +199,9 @@ Public Class A002
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
             Return False
+        Finally
+            If SqlCnn IsNot Nothing Then SqlCnn.Close()
+            SqlCmd.Dispose()
         End Try
 
     End Function
@@ -235,6 +239,9 @@ Public Class A002
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
             Return False
+        Finally
+            If SqlCnn IsNot Nothing Then SqlCnn.Close()
+            SqlCmd.Dispose()
         End Try
 
     End Function
