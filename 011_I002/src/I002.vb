@@ -40,6 +40,7 @@ Partial Public Class I002
             Cn.Close() : Cn = Nothing
             Return IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
+            If Cn IsNot Nothing Then Cn.Close()
             sbInfo.Text = ex.Message.ToString.Trim
             Return False
         End Try
@@ -71,6 +72,7 @@ Partial Public Class I002
             Cn.Close() : Cn = Nothing
             Return IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
+            If Cn IsNot Nothing Then Cn.Close()
             sbInfo.Text = ex.Message.ToString.Trim
             Return False
         End Try
