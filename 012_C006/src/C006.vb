@@ -25,6 +25,7 @@ Public Class C006
                                             txtC009.Text.Trim & Chr(176) & _
                                             txtC010.Text.Trim & Chr(176) & _
                                             IIf(chkC011.Checked, "0", "1")
+            .Nodes(.Tag.ToString.Trim).ImageIndex = IIf(chkC011.Checked, 3, 0)
         End With
     End Sub
 
@@ -210,6 +211,7 @@ Public Class C006
             ' as the message, and the save counts as failed.
             Return IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
+            If sqlConnection1 IsNot Nothing Then sqlConnection1.Close()
             sbInfo.Text = ex.Message.ToString.Trim
             Return False
         End Try
@@ -239,6 +241,7 @@ Public Class C006
             ' Same "OK" rule as the save.
             Return IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
+            If SQLConnection1 IsNot Nothing Then SQLConnection1.Close()
             sbInfo.Text = ex.Message.ToString.Trim
             Return False
         End Try
