@@ -7,6 +7,10 @@ Public Class C009
     Private fSysSet As New clsPublic
 
     Private Sub fImportData()
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf fImportData))
+            Return
+        End If
         Dim OFD As New OpenFileDialog
         With OFD
             .Filter = "Excel 文件(*.xls)|*.xls"
@@ -95,6 +99,8 @@ Public Class C009
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString().Trim
             fExecProcedures = False
+        Finally
+            If cnADOConnection IsNot Nothing Then cnADOConnection.Dispose()
         End Try
     End Function
 
@@ -170,7 +176,7 @@ Public Class C009
 
     Protected Overrides Sub fBasetlImportClick()
         Try
-            ' The dialog and the row loop run on their own thread, and this call returns at once.
+            ' The dialog and the row loop are started from their own thread and run on the UI thread, and this call returns at once.
             fThread = New System.Threading.Thread(AddressOf fImportData)
             fThread.SetApartmentState(Threading.ApartmentState.STA)     '*** 記得把執行緒狀態設為STA 否則開窗將會得到例外
             fThread.Start()
@@ -230,6 +236,8 @@ Public Class C009
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString().Trim
             fBaseDeleteData = False
+        Finally
+            If cnADOConnection IsNot Nothing Then cnADOConnection.Dispose()
         End Try
     End Function
 
