@@ -62,6 +62,7 @@ Public Class L008
 
             fSysSet.gShowFormsDataList(Text & "-資料明細", vSQL)
         Catch ex As Exception
+            sbInfo.Text = ex.Message
             Exit Sub
         Finally
             ' Runs even when building or showing the query fails, so the wait cursor never stays
