@@ -9,6 +9,8 @@ Public Class A001
             ' The tree's Tag holds the c001 of the current node, and that node must exist under
             ' that key.
             .Nodes.Item(.Tag.ToString.Trim).Text = Me.txtC002.Text.Trim & " " & Me.txtC003.Text.Trim
+            .Nodes.Item(.Tag.ToString.Trim).ImageIndex = IIf(Me.chkC005.Checked, 3, 0)
+            .Nodes.Item(.Tag.ToString.Trim).SelectedImageIndex = IIf(Me.chkC005.Checked, 3, 0)
             .Nodes.Item(.Tag.ToString.Trim).Tag = .Tag.ToString.Trim & Chr(176) & Me.txtC002.Text.Trim & Chr(176) & Me.txtC003.Text.Trim & Chr(176) & _
                                      Me.txtC004.Text.Trim & Chr(176) & IIf(Me.chkC005.Checked, 0, 1)
         End With
@@ -167,6 +169,7 @@ Public Class A001
             Return IIf(Me.sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
             Me.sbInfo.Text = ex.Message.ToString.Trim
+            If l_SqlCnn IsNot Nothing Then l_SqlCnn.Close()
             Return False
         End Try
 
@@ -193,6 +196,7 @@ Public Class A001
             Return IIf(Me.sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If l_SqlCnn IsNot Nothing Then l_SqlCnn.Close()
             Return False
         End Try
     End Function
