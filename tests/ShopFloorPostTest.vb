@@ -117,7 +117,10 @@ Public Class ShopFloorPostTest
         f.Close()
     End Sub
 
-    ''' <summary>H014 packs a work order's barcodes, prints a carton's label when full, and reopens a partial carton.</summary>
+    ''' <summary>
+    ''' H014 packs a work order's barcodes, prints a carton's label when full, and reopens a partial carton.
+    ''' Without a route to post at, Exit still closes it.
+    ''' </summary>
     <Fact>
     Public Sub H014_PacksCartonsAndReopensAPartialOne()
         Plant("HG", "0101", "0101")
@@ -139,6 +142,10 @@ Public Class ShopFloorPostTest
         Enter(f, "txtC002", "HG0004")
         Assert.Equal("HG-0002", Value("select c006 from tbl041 where c002='HG0004'"))
         f.Close()
+        clsPublic.gWorkEvt.workRoute_No = ""
+        f = Show("H014")
+        Click(f, "tlExit")
+        Assert.True(f.IsDisposed)
     End Sub
 
     ''' <summary>A carton takes only barcodes of its order's model, up to the model's count; a barcode only for its own order.</summary>

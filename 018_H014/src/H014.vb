@@ -43,6 +43,7 @@ Public Class H014
             sbNote.Tag = Val(dt.Rows(0).Item("c010"))
             sbNote.Text = dt.Rows(0).Item("c010_no").ToString.Trim
         Catch ex As Exception
+            fSysSet.gFormShowError(ex.Message.ToString.Trim)
         Finally
             dt = Nothing
         End Try
@@ -139,6 +140,8 @@ Public Class H014
             End If
         Catch ex As Exception
             Throw ex
+        Finally
+            If con IsNot Nothing Then con.Close()
         End Try
     End Function
     '選擇包裝箱號
@@ -184,6 +187,7 @@ Public Class H014
 
 #Region "PROTECTED METHORD"
     Protected Overrides Sub fBasetlPrintClick()
+        Dim xls As Excel.Application = Nothing
         Try
             sbInfo.Text = ""
             ' The label template is picked by customer number from txtVender.Tag, and its file
@@ -193,7 +197,7 @@ Public Class H014
                 sbInfo.Text = "請設置報表資料!"
                 Exit Sub
             End If
-            Dim xls As New Excel.Application
+            xls = New Excel.Application
             ' With alerts off, closing the changed workbook does not stop at a save prompt.
             xls.Application.DisplayAlerts = False
             xls.Application.Visible = False
@@ -224,6 +228,13 @@ Public Class H014
             GC.Collect()
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If xls IsNot Nothing Then
+                Try
+                    xls.Quit()
+                Catch
+                End Try
+                xls = Nothing
+            End If
         End Try
     End Sub
     Protected Overrides Sub fBaseInit()
@@ -266,9 +277,10 @@ Public Class H014
         fDvRpt = fSysSet.gGetReportsName(Me)
     End Sub
     Protected Overrides Sub tlExit_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        ' An enabled group box means no work order has been confirmed, so Exit closes the form;
-        ' otherwise it only resets the screen through a refresh.
-        If grpBox.Enabled Then 'true 為初始化狀態
+        ' An enabled group box means no work order has been confirmed, and a disabled group box
+        ' together with a disabled scan box means the route check failed; in both cases Exit
+        ' closes the form; otherwise it only resets the screen through a refresh.
+        If grpBox.Enabled OrElse Not txtC002.Enabled Then 'true 為初始化狀態
             Me.Close()
         Else
             tlRefresh_Click(sender, e)
@@ -336,6 +348,7 @@ Public Class H014
                 End With
             Next
         Catch ex As Exception
+            fSysSet.gFormShowError(ex.Message.ToString.Trim)
         Finally
             dt = Nothing
         End Try
@@ -441,6 +454,7 @@ Public Class H014
             Next
             txtC002.Focus()
         Catch ex As Exception
+            fSysSet.gFormShowError(ex.Message.ToString.Trim)
         Finally
             dt = Nothing
         End Try
