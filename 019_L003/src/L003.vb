@@ -87,7 +87,7 @@ Public Class L003
             Dim sSql As String = fGetSql()
             fSysSet.gShowFormsDataList(Me.Text & "-資料明細", sSql)
         Catch ex As Exception
-
+            sbInfo.Text = ex.Message
         Finally
             ' This runs in Finally, so the cursor is restored even when building or showing the
             ' query throws.
