@@ -33,7 +33,7 @@ Public Class C014
         Try
             Me.Cursor = Cursors.WaitCursor
             tvwResult.Nodes.Clear()
-            ' On any error the tree stays empty or half filled with no message.
+            ' On any error a message is shown and the tree may stay empty or half filled.
             fSysSet.gExecuteDT(fSQLStr, fWriteDT)
 
             For iCnt = 0 To fWriteDT.Rows.Count - 1
@@ -46,6 +46,7 @@ Public Class C014
             Next
             tvwResult.ExpandAll()
         Catch ex As Exception 'handle the error 
+            MsgBox(ex.Message, vbCritical, "Error")
         Finally
             fWriteDT = Nothing
             Me.Cursor = Cursors.Default
@@ -143,6 +144,8 @@ Public Class C014
         Catch ex As Exception 'handle the error
             sbInfo.Text = ex.Message.ToString.Trim
             Return False
+        Finally
+            If cnn IsNot Nothing Then cnn.Close()
         End Try
     End Function
 
@@ -173,6 +176,8 @@ Public Class C014
         Catch ex As Exception 'handle the error
             sbInfo.Text = ex.Message.ToString.Trim
             Return False
+        Finally
+            If cnn IsNot Nothing Then cnn.Close()
         End Try
     End Function
 
