@@ -20,7 +20,7 @@ Public Class Z001
             arydgv(1) = dgvList
             fSysSet.gExportDataGridViewToExcel(arydgv, True)
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
