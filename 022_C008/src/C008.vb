@@ -6,6 +6,10 @@ Public Class C008
     Private fSysSet As New clsPublic
 
     Private Sub fImportData()
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf fImportData))
+            Return
+        End If
 
         Dim objDlg As New System.Windows.Forms.OpenFileDialog
         With objDlg
@@ -115,6 +119,7 @@ Public Class C008
             Return IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If sqlConn IsNot Nothing Then sqlConn.Close()
             Return False
         End Try
     End Function
@@ -176,6 +181,7 @@ Public Class C008
             tvwResult.ExpandAll()
             Exit Sub
         Catch ex As Exception
+            sbInfo.Text = ex.Message.ToString.Trim
             Exit Sub
         Finally
             dtb = Nothing
@@ -283,6 +289,7 @@ Public Class C008
             Return IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If sqlConn IsNot Nothing Then sqlConn.Close()
             Return False
         End Try
     End Function
