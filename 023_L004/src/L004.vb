@@ -85,6 +85,7 @@ Public Class L004
             strSQL = fGetSql()
             Call fSysSet.gShowFormsDataList(Me.Text & "-資料明細", strSQL)
         Catch ex As Exception
+            sbInfo.Text = ex.Message
         Finally
             Me.Cursor = Cursors.Default
         End Try
