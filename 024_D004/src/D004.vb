@@ -64,6 +64,7 @@ Public Class D004
       Return IIf(sbInfo.Text.Trim = "OK", True, False)
     Catch ex As Exception
       sbInfo.Text = ex.Message.ToString.Trim
+      If sqlcn IsNot Nothing Then sqlcn.Close()
       Return False
     End Try
   End Function
@@ -87,6 +88,7 @@ Public Class D004
       Return IIf(sbInfo.Text.Trim = "OK", True, False)
     Catch ex As Exception
       sbInfo.Text = ex.Message.ToString.Trim
+      If sqlcn IsNot Nothing Then sqlcn.Close()
       Return False
     End Try
   End Function
