@@ -44,6 +44,7 @@ Public Class H015
     End Function
 
     Private Sub fPrintPkgInfo(ByVal mPrintInfo As PrintInfo)
+        Dim xlAppObj As Microsoft.Office.Interop.Excel.Application = Nothing
         Try
             sbInfo.Text = ""
             ' The report rows are matched by customer number. The first matching row's c004 is
@@ -54,7 +55,6 @@ Public Class H015
                 Exit Sub
             End If
 
-            Dim xlAppObj As Microsoft.Office.Interop.Excel.Application
             Dim xlBookObj As Microsoft.Office.Interop.Excel.Workbook
             Dim xlSheetObj As Microsoft.Office.Interop.Excel.Worksheet
 
@@ -87,6 +87,14 @@ Public Class H015
             System.GC.Collect()
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If xlAppObj IsNot Nothing Then
+                Try
+                    xlAppObj.Quit()
+                Catch
+                End Try
+                xlAppObj = Nothing
+                System.GC.Collect()
+            End If
         End Try
 
     End Sub
@@ -124,7 +132,7 @@ Public Class H015
             sbNote.Tag = Val(vDT.Rows(0)("c010"))
             sbNote.Text = vDT.Rows(0)("c010_no").ToString.Trim
         Catch ex As Exception
-
+            fSysSet.gFormShowError(ex.Message)
         Finally
             vDT = Nothing
         End Try
@@ -225,6 +233,7 @@ Public Class H015
             sbPro.Value = 0
             Return True
         Catch ex As Exception
+            sbInfo.Text = ex.Message
             Return False
         Finally
             vDT = Nothing
@@ -279,6 +288,8 @@ Public Class H015
         Catch ex As Exception
             fSysSet.gFormShowError(ex.Message)
             Return False
+        Finally
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
     End Function
 
@@ -345,6 +356,8 @@ Public Class H015
         Catch ex As Exception
             fSysSet.gFormShowError(ex.Message)
             Return False
+        Finally
+            If conn IsNot Nothing Then conn.Dispose()
         End Try
     End Function
 
