@@ -86,6 +86,8 @@ Public Class D005
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
             Return False
+        Finally
+            If sqlConn IsNot Nothing Then sqlConn.Dispose()
         End Try
     End Function
 
@@ -111,6 +113,8 @@ Public Class D005
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
             Return False
+        Finally
+            If sqlConn IsNot Nothing Then sqlConn.Dispose()
         End Try
     End Function
     Protected Overrides Sub fBaseSaveAddNewUpdateFormItems()
