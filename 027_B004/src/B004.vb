@@ -148,6 +148,9 @@ Public Class B004
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
             Return False
+        Finally
+            myCmd.Dispose()
+            If DBconn IsNot Nothing Then DBconn.Close()
         End Try
 
     End Function
@@ -185,6 +188,9 @@ Public Class B004
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
             Return False
+        Finally
+            myCmd.Dispose()
+            If DBconn IsNot Nothing Then DBconn.Close()
         End Try
 
     End Function
