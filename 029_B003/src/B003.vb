@@ -50,7 +50,7 @@ Public Class B003
          ClsLoadData.gLoadDepartmentData(cboC005)
 
       Catch ex As Exception
-
+         sbInfo.Text = ex.Message.ToString.Trim
       Finally
          Me.Cursor = Cursors.Default
       End Try
@@ -210,6 +210,7 @@ Public Class B003
 
       Catch ex As Exception
          sbInfo.Text = ex.Message.ToString.Trim
+         If mySqlConnection IsNot Nothing Then mySqlConnection.Close()
          fBaseSaveData = False
       End Try
 
@@ -248,6 +249,7 @@ Public Class B003
 
       Catch ex As Exception
          sbInfo.Text = ex.Message.ToString.Trim
+         If mySqlConnection IsNot Nothing Then mySqlConnection.Close()
          fBaseDeleteData = False
       End Try
 
