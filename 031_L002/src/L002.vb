@@ -13,13 +13,13 @@ Public Class L002
     Private Sub fSetDataGridViewDataSource(ByVal mSql As String, ByVal dgvResult As DataGridView)
         Dim mDt As New DataTable
         Try
-            ' The grid is cleared first, so if the query fails (the error is swallowed below), it
+            ' The grid is cleared first, so if the query fails (the error goes to the status bar below), it
             ' shows nothing rather than the previous order's rows.
             dgvResult.DataSource = Nothing
             fSysSet.gExecuteDT(mSql, mDt)
             dgvResult.DataSource = mDt
         Catch ex As Exception
-
+            sbInfo.Text = ex.Message.ToString.Trim
         End Try
     End Sub
 
