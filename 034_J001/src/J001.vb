@@ -28,6 +28,7 @@ Public Class J001
                 .DataSource = dt
             End With
         Catch ex As Exception
+            sbInfo.Text = ex.Message
 
         Finally
             dt = Nothing
@@ -177,6 +178,7 @@ Public Class J001
             Return IIf(sbInfo.Text.Trim() = "OK", True, False)
         Catch ex As Exception
             sbInfo.Text = ex.Message
+            If tmpConn IsNot Nothing Then tmpConn.Dispose()
             Return False
         End Try
     End Function
@@ -363,6 +365,7 @@ Public Class J001
                 btxtC006.Focus()
             End If
         Catch ex As Exception
+            sbInfo.Text = ex.Message
 
         End Try
     End Sub
