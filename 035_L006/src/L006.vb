@@ -12,7 +12,7 @@ Public Class L006
             fSysSet.gExecuteDT(mSql, dtTmp)
             dgvResult.DataSource = dtTmp
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
     ''' <summary>
