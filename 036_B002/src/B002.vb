@@ -236,6 +236,7 @@ Public Class B002
 
         Catch ex As Exception
             Me.sbInfo.Text = ex.Message.ToString.Trim
+            If sqlCnn IsNot Nothing Then sqlCnn.Close()
             Return False
         End Try
     End Function
