@@ -13,6 +13,12 @@ Public Class MasterTest
             Assert.Equal("條碼規則還有剩餘位數未使用!", M.Save(frm))
             M.Fill(frm, "cboC003", "B06", "nUpC004", 2, "txtC005", "AB") : Ui.Click(frm, "btnAdd")
             M.Fill(frm, "cboC003", "B04", "nUpC004", 3) : Ui.Click(frm, "btnAdd")
+            ' A double-click with both rows selected removes the last one and gives back its digits alone.
+            Dim lst As ListView = Ui.Item(frm, "lstResult")
+            lst.Items(0).Selected = True : lst.Items(1).Selected = True
+            M.Raise(lst, "DoubleClick")
+            Assert.Equal("3", Ui.Item(frm, "btxtC005").Text)
+            M.Fill(frm, "cboC003", "B04", "nUpC004", 3) : Ui.Click(frm, "btnAdd")
             Assert.Equal("OK", M.Save(frm))
             Dim id = M.Id("tbl015", "R03")
             Assert.Equal("B043,B062AB", Value("select string_agg(c003||c004||c005, ',' order by c003) from tbl016 where c002=" & id))

@@ -49,6 +49,7 @@ Public Class C003
         Try
             fSysSet.gExecuteDT(lstrSQL, ldtSource)
             With cboC003
+                .DataSource = Nothing
                 .Items.Clear()
                 .DisplayMember = "c002"
                 .ValueMember = "c004"
@@ -256,6 +257,7 @@ Public Class C003
             fBaseSaveData = IIf(sbInfo.Text.Trim = "OK", True, False)
 
         Catch ex As Exception
+            If cn IsNot Nothing Then cn.Close()
             sbInfo.Text = ex.Message.ToString.Trim
             fBaseSaveData = False
         End Try
@@ -292,6 +294,7 @@ Public Class C003
             fBaseDeleteData = IIf(sbInfo.Text.Trim = "OK", True, False)
 
         Catch ex As Exception
+            If cn IsNot Nothing Then cn.Close()
             sbInfo.Text = ex.Message.ToString.Trim
             fBaseDeleteData = False
         End Try
@@ -529,9 +532,9 @@ Public Class C003
                         ' Sequence numbers are kept equal to position + 1 by the renumbering
                         ' below, so the index is derived from them.
                         lintIndex = Val(li.SubItems(0).Text.Trim) - 1
-                        '未保存時修改時，需要回復已移除的空間
-                        btxtC005.Text = Val(btxtC005.Text) + Val(li.SubItems(2).Text)
                     Next
+                    '未保存時修改時，需要回復已移除的空間
+                    btxtC005.Text = Val(btxtC005.Text) + Val(lstResult.Items(lintIndex).SubItems(2).Text)
                     Try
                         For Each r As DataRow In fDtList.Rows
                             ' Fields of a Deleted row cannot be read, so such rows are skipped.
