@@ -11,6 +11,10 @@ Public Class C005
 #Region "自用程序及子程式"
 
     Private Sub fImportData()
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf fImportData))
+            Return
+        End If
         Dim oDlg As New OpenFileDialog
         With oDlg
             .Filter = "Excel 文件(*.xls)|*.xls"
@@ -115,6 +119,7 @@ Public Class C005
             Return IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch Ex As Exception
             sbInfo.Text = Ex.Message.ToString.Trim()
+            If sqlConnection1 IsNot Nothing Then sqlConnection1.Close()
             Return False
         End Try
     End Function
@@ -230,6 +235,7 @@ Public Class C005
 
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim()
+            If sqlConnection1 IsNot Nothing Then sqlConnection1.Close()
             Return False
         End Try
     End Function
