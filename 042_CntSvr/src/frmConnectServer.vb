@@ -101,13 +101,22 @@ Public Class frmConnectServer
         End If
         Select Case cboType.Text
             Case "Windows"
-                str = "server=" & txtServer.Text.Trim() & ";database=" & txtData.Text.Trim() & _
-        ";Trusted_Connection=yes;Connection Timeout=" & Val(txtTime.Text)
+                Dim csbWin As New SqlConnectionStringBuilder()
+                csbWin.DataSource = txtServer.Text.Trim()
+                csbWin.InitialCatalog = txtData.Text.Trim()
+                csbWin.IntegratedSecurity = True
+                csbWin.ConnectTimeout = CInt(Val(txtTime.Text))
+                str = csbWin.ConnectionString
 
             Case "SQL Server"
-                str = "server=" & txtServer.Text.Trim() & ";database=" & txtData.Text.Trim() & _
-      ";Trusted_Connection=no;Connection Timeout=" & Val(txtTime.Text) & ";uid=" & txtUid.Text.Trim() & _
-      ";pwd=" & txtPwd.Text.Trim()
+                Dim csbSql As New SqlConnectionStringBuilder()
+                csbSql.DataSource = txtServer.Text.Trim()
+                csbSql.InitialCatalog = txtData.Text.Trim()
+                csbSql.IntegratedSecurity = False
+                csbSql.ConnectTimeout = CInt(Val(txtTime.Text))
+                csbSql.UserID = txtUid.Text.Trim()
+                csbSql.Password = txtPwd.Text.Trim()
+                str = csbSql.ConnectionString
         End Select
         Dim SL As New SqlClient.SqlConnection(str)
         Try
@@ -171,12 +180,14 @@ Public Class frmConnectServer
 
     Private Function fWriteClientINI() As Boolean
         Try
-            fWriteINI("Server", "server", txtServer.Text.Trim())
-            fWriteINI("Server", "type", cboType.SelectedIndex)
-            fWriteINI("Server", "db", txtData.Text.Trim())
-            fWriteINI("Server", "uid", txtUid.Text.Trim())
-            fWriteINI("Server", "pwd", Md5Encrypt(txtPwd.Text.Trim))
-            fWriteINI("Server", "time", txtTime.Text.Trim())
+            If fWriteINI("Server", "server", txtServer.Text.Trim()) = 0 OrElse _
+               fWriteINI("Server", "type", cboType.SelectedIndex) = 0 OrElse _
+               fWriteINI("Server", "db", txtData.Text.Trim()) = 0 OrElse _
+               fWriteINI("Server", "uid", txtUid.Text.Trim()) = 0 OrElse _
+               fWriteINI("Server", "pwd", Md5Encrypt(txtPwd.Text.Trim)) = 0 OrElse _
+               fWriteINI("Server", "time", txtTime.Text.Trim()) = 0 Then
+                Throw New IOException("無法寫入: " & fINIFileName)
+            End If
             Return True
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString(), "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

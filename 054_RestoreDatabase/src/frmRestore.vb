@@ -136,14 +136,21 @@ Public Class frmRestore
             If My.Computer.FileSystem.FileExists(fINIFileName) = False Then Return False
             Select Case Val(fGetINI("Server", "type", 1))
                 Case 0
-                    fStrCnn = "server=" & fGetINI("Server", "server", "") & ";database=" & fGetINI("Server", "db", "") & _
-                    ";Trusted_Connection=yes" & _
-                    ";Connection Timeout=" & CStr(Val(fGetINI("Server", "time", 30)))
+                    Dim csbWin As New SqlConnectionStringBuilder()
+                    csbWin.DataSource = fGetINI("Server", "server", "")
+                    csbWin.InitialCatalog = fGetINI("Server", "db", "")
+                    csbWin.IntegratedSecurity = True
+                    csbWin.ConnectTimeout = CInt(Val(fGetINI("Server", "time", 30)))
+                    fStrCnn = csbWin.ConnectionString
                 Case 1
-                    fStrCnn = "server=" & fGetINI("Server", "server", "") & ";database=" & fGetINI("Server", "db", "") & _
-                    ";Trusted_Connection=no" & _
-                    ";Connection Timeout=" & CStr(Val(fGetINI("Server", "time", 30))) & _
-                    ";uid=" & fGetINI("Server", "uid", "") & ";pwd=" & Md5Decrypt(fGetINI("Server", "pwd", ""))
+                    Dim csbSql As New SqlConnectionStringBuilder()
+                    csbSql.DataSource = fGetINI("Server", "server", "")
+                    csbSql.InitialCatalog = fGetINI("Server", "db", "")
+                    csbSql.IntegratedSecurity = False
+                    csbSql.ConnectTimeout = CInt(Val(fGetINI("Server", "time", 30)))
+                    csbSql.UserID = fGetINI("Server", "uid", "")
+                    csbSql.Password = Md5Decrypt(fGetINI("Server", "pwd", ""))
+                    fStrCnn = csbSql.ConnectionString
             End Select
             Return True
         Catch ex As Exception

@@ -603,19 +603,21 @@ Public Class clsPublic
             gStrConn.ServerTime = fGetINI("Server", "time", 30)
             Select Case Val(gStrConn.ServerType)
                 Case 0
-                    gStrConn.StrCnn = "server=" + gStrConn.ServerName.ToString.Trim + _
-                                      ";Pooling=true;Min Pool Size=1" + _
-                                      ";database=" + gStrConn.ServerMainDB.ToString.Trim + _
-                                      ";Trusted_Connection=yes" + _
-                                      ";Connection Timeout=" + CStr(Val(gStrConn.ServerTime))
+                    Dim csbWin As New SqlConnectionStringBuilder("Pooling=true;Min Pool Size=1")
+                    csbWin.DataSource = gStrConn.ServerName.ToString.Trim
+                    csbWin.InitialCatalog = gStrConn.ServerMainDB.ToString.Trim
+                    csbWin.IntegratedSecurity = True
+                    csbWin.ConnectTimeout = CInt(Val(gStrConn.ServerTime))
+                    gStrConn.StrCnn = csbWin.ConnectionString
                 Case 1
-                    gStrConn.StrCnn = "server=" + gStrConn.ServerName.ToString.Trim + _
-                                      ";Pooling=true;Min Pool Size=1" + _
-                                      ";database=" + gStrConn.ServerMainDB.ToString.Trim + _
-                                      ";Trusted_Connection=no" + _
-                                      ";Connection Timeout=" + CStr(Val(gStrConn.ServerTime)) + _
-                                      ";uid=" + gStrConn.ServerUID.ToString.Trim + _
-                                      ";pwd=" + gStrConn.ServerPWD.ToString.Trim
+                    Dim csbSql As New SqlConnectionStringBuilder("Pooling=true;Min Pool Size=1")
+                    csbSql.DataSource = gStrConn.ServerName.ToString.Trim
+                    csbSql.InitialCatalog = gStrConn.ServerMainDB.ToString.Trim
+                    csbSql.IntegratedSecurity = False
+                    csbSql.ConnectTimeout = CInt(Val(gStrConn.ServerTime))
+                    csbSql.UserID = gStrConn.ServerUID.ToString.Trim
+                    csbSql.Password = gStrConn.ServerPWD.ToString.Trim
+                    gStrConn.StrCnn = csbSql.ConnectionString
             End Select
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
