@@ -83,6 +83,7 @@ Public Class D001
             Return IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If cnn IsNot Nothing Then cnn.Close()
             Return False
         End Try
 
@@ -111,6 +112,7 @@ Public Class D001
             Return IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If cnn IsNot Nothing Then cnn.Close()
             Return False
         End Try
 
