@@ -74,6 +74,7 @@ Public Class E001
 
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If Not MySqlConnection Is Nothing Then MySqlConnection.Close()
             Return False
         End Try
     End Function
@@ -101,6 +102,7 @@ Public Class E001
             Return IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If Not MySqlConnection Is Nothing Then MySqlConnection.Close()
             Return False
         End Try
     End Function
