@@ -42,6 +42,8 @@ Public Class E002
             Return IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            mSaveCmd.Dispose()
+            mConn.Close()
             Return False
         End Try
     End Function
@@ -154,6 +156,7 @@ Public Class E002
                 End With
             Next
         Catch ex As Exception
+            sbInfo.Text = ex.Message.ToString.Trim
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -202,20 +205,20 @@ Public Class E002
 
     Private Sub btnFindResult_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindResult.Click
         Try
-            btnFindBegin.Enabled = False
+            btnFindResult.Enabled = False
             fLoadResult("select * from V_T36_DOING order by c002", tvwResult)
         Catch ex As Exception
         Finally
-            btnFindBegin.Enabled = True
+            btnFindResult.Enabled = True
         End Try
     End Sub
     Private Sub btnFindEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindEnd.Click
         Try
-            btnFindBegin.Enabled = False
+            btnFindEnd.Enabled = False
             fLoadResult("select * from V_T36_END order by c002", tvwEnd)
         Catch ex As Exception
         Finally
-            btnFindBegin.Enabled = True
+            btnFindEnd.Enabled = True
         End Try
 
     End Sub
