@@ -82,6 +82,7 @@ Public Class F001
             fSaveData = IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If SqlConn IsNot Nothing Then SqlConn.Close()
             fSaveData = False
         End Try
     End Function
@@ -106,6 +107,7 @@ Public Class F001
             fBaseDeleteData = IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If SqlConn IsNot Nothing Then SqlConn.Close()
             fBaseDeleteData = False
         End Try
     End Function
