@@ -60,7 +60,7 @@ Public Class G001
             End With
 
         Catch ex As Exception
-
+            sbInfo.Text = ex.Message.ToString().Trim()
         Finally
             ' This only clears the local variable. The combo's DataSource still holds the table.
             TB006DataTable = Nothing
@@ -95,6 +95,8 @@ Public Class G001
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString().Trim()
             Return False
+        Finally
+            If ISqlConnection IsNot Nothing Then ISqlConnection.Dispose()
         End Try
     End Function
 
@@ -185,6 +187,8 @@ Public Class G001
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString().Trim()
             Return False
+        Finally
+            If ISqlConnection IsNot Nothing Then ISqlConnection.Dispose()
         End Try
 
     End Function
