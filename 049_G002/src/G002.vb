@@ -50,6 +50,7 @@ Public Class G002
                 Next ii
             End With
         Catch ex As Exception
+            sbInfo.Text = ex.Message.ToString.Trim
         Finally
             dt = Nothing
         End Try
@@ -130,6 +131,7 @@ Public Class G002
             End With
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If ssqlConnetStr IsNot Nothing Then ssqlConnetStr.Close()
             blnSave = False
         End Try
         Return blnSave
@@ -159,6 +161,7 @@ Public Class G002
             End With
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If ssqlConnetStr IsNot Nothing Then ssqlConnetStr.Close()
             blnDeleteData = False
         End Try
         Return blnDeleteData
