@@ -3,6 +3,7 @@ Public Class ShopFloorPostTest
     Inherits ShopFloor
     ''' <summary>
     ''' H001 posts a checked barcode OK and another NG with a bad code (the repair's defect); counters and lists follow.
+    ''' A barcode that fails the check turns OK and NG off again.
     ''' A bad code bound to a route is taken only at that route.
     ''' </summary>
     <Fact>
@@ -13,6 +14,9 @@ Public Class ShopFloorPostTest
         Proc("usp_InsertTbl023", "@c002", "HA2", "@c003", "HAE3", "@c004", "錯件", "@c005", "", "@c006", "1", "@c007", 1)
         Bind("H001", "HA1")
         Dim f = Show("H001")
+        Enter(f, "txtC002", "HA0001")
+        Enter(f, "txtC002", "HAX")
+        Assert.False(Ui.Item(f, "btnOK").Enabled)
         Enter(f, "txtC002", "HA0001")
         Click(f, "btnOK")
         Assert.Equal("OK", Text(f, "lblC002State"))

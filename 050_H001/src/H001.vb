@@ -42,6 +42,7 @@ Public Class H001
             objcnn.Close() : objcnn = Nothing
             Return IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
+            If objcnn IsNot Nothing Then objcnn.Close()
             sbInfo.Text = ex.Message
             Return False
         End Try
@@ -62,6 +63,7 @@ Public Class H001
                 gWorkEvt.workStation_UnLockTime = Format(DateAdd(DateInterval.Day, -5, Now), "yyyy-MM-dd HH:mm:ss")
             End If
         Catch ex As Exception
+            Throw
         Finally
             dtbl = Nothing
         End Try
@@ -300,6 +302,7 @@ Public Class H001
                 Return False
             End If
         Catch ex As Exception
+            If objcnn IsNot Nothing Then objcnn.Close()
             fSysSet.gFormShowError(ex.Message)
             Return False
         End Try
@@ -379,6 +382,7 @@ Public Class H001
                 Return False
             End If
         Catch ex As Exception
+            If objcnn IsNot Nothing Then objcnn.Close()
             fSysSet.gFormShowError(ex.Message)
             Return False
         End Try
@@ -420,6 +424,7 @@ Public Class H001
                 Return False
             End If
         Catch ex As Exception
+            If objcnn IsNot Nothing Then objcnn.Close()
             fSysSet.gFormShowError(ex.Message)
             Return False
         End Try
@@ -441,6 +446,8 @@ Public Class H001
         Catch ex As Exception
             fSysSet.gFormShowError(ex.Message)
             Return False
+        Finally
+            objcnn.Close()
         End Try
     End Function
     ''' <summary>
@@ -560,6 +567,10 @@ Public Class H001
                     btnNG.Enabled = True
                     btnOK.Focus()
                 Else
+                    btnOK.Enabled = False
+                    btnNG.Enabled = False
+                    txtC003.Enabled = False
+                    btnSave.Enabled = False
                     txtC002.SelectionStart = 0
                     txtC002.SelectionLength = txtC002.Text.Length
                 End If
