@@ -99,7 +99,7 @@ Public Class ShopFloorPostTest
         f.Close()
     End Sub
 
-    ''' <summary>H002 posts with the paste alone, its usable-time countdown ends at 0; a jar that is not mixed yet cannot be opened.</summary>
+    ''' <summary>H002 posts with the paste alone (a barcode failing the check turns OK off), its usable-time countdown ends at 0; a jar that is not mixed yet cannot be opened.</summary>
     <Fact>
     Public Sub H002_PostsWithPasteOnly()
         Plant("HF", "0101")
@@ -110,6 +110,9 @@ Public Class ShopFloorPostTest
         Assert.Contains("錫膏[HFU]攪拌還未結束!", Enter(f, "txtC005", "HFU"))
         Enter(f, "txtC005", "HFT")
         Click(f, "btnOpen")
+        Enter(f, "txtC002", "HF0001")
+        Enter(f, "txtC002", "HFX")
+        Assert.False(Ui.Item(f, "btnOK").Enabled)
         Enter(f, "txtC002", "HF0001")
         Click(f, "btnOK")
         Assert.Equal("HFT", Value("select c009+isnull(c010,'') from tbl042 where c002='HF0001'"))

@@ -111,6 +111,8 @@ Public Class H002
         Catch ex As Exception
             fSysSet.gFormShowError(ex.Message)
             Return False
+        Finally
+            If objConn IsNot Nothing Then objConn.Close()
         End Try
     End Function
 
@@ -203,6 +205,8 @@ Public Class H002
         Catch ex As Exception
             fSysSet.gFormShowError(ex.Message)
             Return False
+        Finally
+            If objConn IsNot Nothing Then objConn.Close()
         End Try
     End Function
 
@@ -235,6 +239,8 @@ Public Class H002
         Catch ex As Exception
             sbInfo.Text = ex.Message
             Return False
+        Finally
+            If objConn IsNot Nothing Then objConn.Close()
         End Try
     End Function
 
@@ -256,7 +262,7 @@ Public Class H002
             End If
 
         Catch ex As Exception
-
+            Throw
         Finally
             dt = Nothing
         End Try
@@ -577,6 +583,8 @@ Public Class H002
         Catch ex As Exception
             fSysSet.gFormShowError(ex.Message)
             Return False
+        Finally
+            If objConn IsNot Nothing Then objConn.Close()
         End Try
     End Function
 
@@ -665,6 +673,8 @@ Public Class H002
         Catch ex As Exception
             fSysSet.gFormShowError(ex.Message)
             Return False
+        Finally
+            If objConn IsNot Nothing Then objConn.Close()
         End Try
     End Function
 
@@ -709,6 +719,8 @@ Public Class H002
         Catch ex As Exception
             fSysSet.gFormShowError(ex.Message)
             Return False
+        Finally
+            If objConn IsNot Nothing Then objConn.Close()
         End Try
     End Function
 
@@ -733,6 +745,9 @@ Public Class H002
         Catch ex As Exception
             fSysSet.gFormShowError(ex.Message)
             Return False
+        Finally
+            objConn.Close()
+            objConn.Dispose()
         End Try
     End Function
 
@@ -898,6 +913,10 @@ Public Class H002
                         btnNG.Enabled = True
                         btnOK.Focus()
                     Else
+                        btnOK.Enabled = False
+                        btnNG.Enabled = False
+                        txtC003.Enabled = False
+                        btnSave.Enabled = False
                         txtC002.SelectionStart = 0
                         txtC002.SelectionLength = txtC002.Text.Length
                     End If
