@@ -39,7 +39,8 @@ Public Class H005
             Next
             sbPro.Value = 0
         Catch ex As Exception
-
+            sbPro.Value = 0
+            fSysSet.gFormShowError(ex.Message.ToString.Trim)
         Finally
             mDTbl = Nothing
         End Try
@@ -67,7 +68,8 @@ Public Class H005
             Next
             sbPro.Value = 0
         Catch ex As Exception
-
+            sbPro.Value = 0
+            fSysSet.gFormShowError(ex.Message.ToString.Trim)
         End Try
     End Sub
     ''' <summary>
@@ -122,6 +124,7 @@ Public Class H005
                 .timerUpload.Enabled = True
             End If
             .ShowDialog()
+            .Dispose()
         End With
         mFrm = Nothing
     End Sub
