@@ -592,6 +592,8 @@ Public Class H005UpLoad
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim & "!"
             fSaveUpLoadMain = False
+        Finally
+            If mSqlConn IsNot Nothing Then mSqlConn.Dispose()
         End Try
     End Function
 
@@ -621,6 +623,8 @@ Public Class H005UpLoad
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim & "!"
             fSaveChange = False
+        Finally
+            If mSqlConn IsNot Nothing Then mSqlConn.Dispose()
         End Try
     End Function
 
@@ -647,6 +651,8 @@ Public Class H005UpLoad
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim & "!"
             fSaveDownLoad = False
+        Finally
+            If mSqlConn IsNot Nothing Then mSqlConn.Dispose()
         End Try
     End Function
 
@@ -746,6 +752,14 @@ Public Class H005UpLoad
         fStepScan.ScanKey = fStepScan.ScanKey & e.KeyChar.ToString.ToUpper
     End Sub
 
+    Private Sub fLoadUpLoadListOnUI()
+        Try
+            Me.Invoke(New MethodInvoker(AddressOf fLoadUpLoadList))
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
     Private Sub timerUpload_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles timerUpload.Tick
         fTimerRun = fTimerRun - 1
         ' The countdown is set back to 600 before the refresh starts. If starting the thread
@@ -753,7 +767,7 @@ Public Class H005UpLoad
         If fTimerRun = 0 Then
             fTimerRun = 600
             Try
-                fThread = New Thread(AddressOf fLoadUpLoadList)
+                fThread = New Thread(AddressOf fLoadUpLoadListOnUI)
                 fThread.Start()
             Catch ex As Exception
 
