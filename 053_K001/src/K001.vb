@@ -66,6 +66,7 @@ Public Class K001
 
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If Not SqlCnn Is Nothing Then SqlCnn.Dispose()
             Return False
         End Try
     End Function
@@ -134,6 +135,7 @@ Public Class K001
 
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If Not SqlCnn Is Nothing Then SqlCnn.Dispose()
             Return False
         End Try
 
