@@ -186,11 +186,12 @@ Public Class frmRestore
     ''' <remarks></remarks>
     Private Function fExecuteSQL(ByVal mSql As String) As Boolean
         Dim sC As String = fStrCnn
+        Dim sCnn As SqlConnection = Nothing
         Try
             If mSql.Trim = "" Or sC.Trim = "" Then
                 Return False
             End If
-            Dim sCnn As SqlConnection = New SqlConnection(sC)
+            sCnn = New SqlConnection(sC)
             Dim sCmd As SqlCommand = New SqlCommand(mSql, sCnn)
             sCnn.Open()
             sCmd.ExecuteNonQuery()
@@ -200,6 +201,8 @@ Public Class frmRestore
         Catch ex As Exception
             txtError.Text &= ex.Message.ToString.Trim & vbCrLf & "--------------------" & vbCrLf
             Return False
+        Finally
+            If sCnn IsNot Nothing Then sCnn.Dispose()
         End Try
     End Function
 
@@ -224,6 +227,10 @@ Public Class frmRestore
 
 #Region "Restore local database"
     Private Sub fRestoreDb()
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf fRestoreDb))
+            Exit Sub
+        End If
         Try
             Cursor = Cursors.WaitCursor
             btnRestore.Enabled = False
@@ -274,7 +281,10 @@ Public Class frmRestore
             Dim strSql As String = "select [name] from master..sysdatabases where [name]='" & fSqlText(txtDB.Text.Trim) & "'"
             Dim myDt As DataTable = New DataTable
             fAddLstItemRunning("database [" & txtDB.Text.Trim & "] was exists")
-            fExecuteDT(strSql, myDt)
+            If fExecuteDT(strSql, myDt) Is Nothing Then
+                fAddLstItemRunNG("database [" & txtDB.Text.Trim & "] was exists")
+                Return False
+            End If
             fAddLstItemRunOK("database [" & txtDB.Text.Trim & "] was exists")
             If myDt.Rows.Count = 0 Then
                 Return fCreateDB()
