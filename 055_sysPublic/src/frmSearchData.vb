@@ -207,7 +207,7 @@ Public Class frmSearchData
                     ' Text columns match anywhere via LIKE '%…%', with quotes doubled. For
                     ' example, column Name and text O'Neil give [Name] like '%O''Neil%'. Empty
                     ' text gives '%%', which matches every non-null value.
-                    strRowFilter = "[" & cboItems.SelectedItem.ToString() & "] like '%" & Me.txtItems.Text.Trim.Replace("'", "''") & "%'"
+                    strRowFilter = "[" & cboItems.SelectedItem.ToString() & "] like '%" & fEscapeLike(Me.txtItems.Text.Trim) & "%'"
                 Case "Int32", "Int64", "Decimal", "Double", "Boolean"
                     ' The text goes in unquoted. Empty or non-numeric text makes RowFilter throw,
                     ' and the Catch below leaves the previous filter in place.
@@ -221,9 +221,24 @@ Public Class frmSearchData
             Me.fSerchView.RowFilter = strRowFilter
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
+
+    Private Function fEscapeLike(ByVal strValue As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In strValue
+            Select Case c
+                Case "*"c, "%"c, "["c, "]"c
+                    sb.Append("[").Append(c).Append("]")
+                Case "'"c
+                    sb.Append("''")
+                Case Else
+                    sb.Append(c)
+            End Select
+        Next
+        Return sb.ToString
+    End Function
 
     Private Sub dgView_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgView.CellDoubleClick
         ' A double-click accepts the selection the same way as OK.
