@@ -312,6 +312,7 @@ Public Class C004
             fBaseSaveData = IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If cn IsNot Nothing Then cn.Close()
             Return False
         End Try
     End Function
@@ -346,6 +347,7 @@ Public Class C004
             fBaseDeleteData = IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If cn IsNot Nothing Then cn.Close()
             Return False
         End Try
     End Function

@@ -80,10 +80,14 @@ Public Class C010
     End Sub
 
     ''' <summary>
-    ''' Runs on the thread started by fBasetlImportClick, which is set to STA for the file dialog.
-    ''' Errors only go to the status bar.
+    ''' Started on the thread that fBasetlImportClick sets to STA for the file dialog, and run on
+    ''' the UI thread. Errors only go to the status bar.
     ''' </summary>
     Private Sub fImportData()
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf fImportData))
+            Return
+        End If
         Dim objLoadExcel As New OpenFileDialog
         Dim dt As DataTable
         With objLoadExcel
@@ -336,6 +340,7 @@ Public Class C010
             Return IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If cnSave IsNot Nothing Then cnSave.Close()
             Return False
         End Try
     End Function
@@ -364,6 +369,7 @@ Public Class C010
             Return IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If cnDelete IsNot Nothing Then cnDelete.Close()
             Return False
         End Try
     End Function

@@ -52,10 +52,15 @@ Public Class C011
     End Sub
 
     ''' <summary>
-    ''' Runs on the separate thread started by fBasetlImportClick. Cancelling the dialog or opening
-    ''' a file with no rows leaves the grid unchanged. Any error text goes to the status bar.
+    ''' Started on the separate thread of fBasetlImportClick and run on the UI thread. Cancelling
+    ''' the dialog or opening a file with no rows leaves the grid unchanged. Any error text goes to
+    ''' the status bar.
     ''' </summary>
     Private Sub fImportData()
+        If Me.InvokeRequired Then
+            Me.Invoke(New MethodInvoker(AddressOf fImportData))
+            Return
+        End If
         Dim openf As New OpenFileDialog
         With openf
             .Filter = "Excel 文件(*.xls)|*.xls"
@@ -229,6 +234,7 @@ Public Class C011
             Return IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If myConnection IsNot Nothing Then myConnection.Close()
             Return False
         End Try
     End Function
@@ -251,6 +257,7 @@ Public Class C011
             Return IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If myConnection IsNot Nothing Then myConnection.Close()
             Return False
         End Try
     End Function

@@ -49,6 +49,7 @@ Public Class D002
             Return IIf(sbInfo.Text.Trim = "OK", True, False)
         Catch ex As Exception
             sbInfo.Text = ex.Message.ToString.Trim
+            If oConn IsNot Nothing Then oConn.Close()
             Return False
         End Try
     End Function
