@@ -695,6 +695,7 @@ Public Class clsPublic
             cnn = Nothing
             Return True
         Catch ex As Exception
+            If cnn IsNot Nothing Then cnn.Close()
             cnn = Nothing
             Throw ex
         End Try
@@ -714,9 +715,9 @@ Public Class clsPublic
 
     Public Function gUpdateTable(ByVal myTable As DataTable, ByVal mSql As String) As Boolean
         Dim strCnn As String = gStrConn.StrCnn
+        Dim cnn As New SqlConnection(strCnn)
         Try
             If mSql.Trim = "" Or strCnn.Trim = "" Then Return False
-            Dim cnn As New SqlConnection(strCnn)
             Dim cmd As New SqlCommand(mSql, cnn)
             Dim da As New SqlDataAdapter(cmd)
             Dim scb As New SqlCommandBuilder(da)
@@ -733,6 +734,7 @@ Public Class clsPublic
             cnn.Close()
             Return True
         Catch ex As Exception
+            cnn.Close()
             Throw ex
         End Try
     End Function
@@ -783,9 +785,9 @@ Public Class clsPublic
 
     Public Function gExecuteDT(ByVal mSQL As String, ByVal mDt As DataTable) As DataTable
         Dim strCnn As String = gStrConn.StrCnn
+        Dim cnn As New SqlConnection(strCnn)
         Try
             If mSQL.Trim = "" Or strCnn.Trim = "" Then Return Nothing
-            Dim cnn As New SqlConnection(strCnn)
             Dim adp As New SqlDataAdapter(mSQL, cnn)
             cnn.Open()
             adp.Fill(mDt)
@@ -793,15 +795,16 @@ Public Class clsPublic
             cnn = Nothing
             Return mDt
         Catch ex As Exception
+            If cnn IsNot Nothing Then cnn.Close()
             Return Nothing
         End Try
     End Function
 
     Private Function fExecuteDT(ByVal mSQL As String, ByVal mDt As DataTable, ByVal ParamArray mParams() As SqlParameter) As DataTable
         Dim strCnn As String = gStrConn.StrCnn
+        Dim cnn As New SqlConnection(strCnn)
         Try
             If mSQL.Trim = "" Or strCnn.Trim = "" Then Return Nothing
-            Dim cnn As New SqlConnection(strCnn)
             Dim adp As New SqlDataAdapter(mSQL, cnn)
             adp.SelectCommand.Parameters.AddRange(mParams)
             cnn.Open()
@@ -810,6 +813,7 @@ Public Class clsPublic
             cnn = Nothing
             Return mDt
         Catch ex As Exception
+            If cnn IsNot Nothing Then cnn.Close()
             Return Nothing
         End Try
     End Function
