@@ -176,7 +176,8 @@ Public Class C009
 
     Protected Overrides Sub fBasetlImportClick()
         Try
-            ' The dialog and the row loop are started from their own thread and run on the UI thread, and this call returns at once.
+            ' The dialog and the row loop are started from their own thread and run on the UI
+            ' thread, and this call returns at once.
             fThread = New System.Threading.Thread(AddressOf fImportData)
             fThread.SetApartmentState(Threading.ApartmentState.STA)     '*** 記得把執行緒狀態設為STA 否則開窗將會得到例外
             fThread.Start()
