@@ -16,7 +16,7 @@ Public Class frmDataList
             Dim oPublic As New clsPublic
             oPublic.gExportDataGridViewToExcel(dgView, True)
         Catch ex As Exception
-            System.Windows.Forms.MessageBox.Show(ex.Message, Me.Text, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
