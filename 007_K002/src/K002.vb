@@ -133,6 +133,8 @@ Public Class K002
             txtPallet.Focus()
             Return False
         End If
+        ' The carton is checked again, so one whose number was edited after its Enter is not
+        ' saved unchecked.
         Call fClearListItems()
         If Not fExistsPkgInfo() Then
             txtPkgNo.Focus()

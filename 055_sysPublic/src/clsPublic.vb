@@ -795,7 +795,7 @@ Public Class clsPublic
             cnn = Nothing
             Return mDt
         Catch ex As Exception
-            If cnn IsNot Nothing Then cnn.Close()
+            cnn.Close()
             Return Nothing
         End Try
     End Function
@@ -813,7 +813,7 @@ Public Class clsPublic
             cnn = Nothing
             Return mDt
         Catch ex As Exception
-            If cnn IsNot Nothing Then cnn.Close()
+            cnn.Close()
             Return Nothing
         End Try
     End Function

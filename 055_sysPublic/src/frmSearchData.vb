@@ -204,9 +204,10 @@ Public Class frmSearchData
             ' table column i + HideColCount. The column's type name picks the filter syntax.
             Select Case fDataTable.Columns(cboItems.SelectedIndex + clsPublic.gDataQueryItems.HideColCount).DataType.Name.ToString.Trim
                 Case "String"
-                    ' Text columns match anywhere via LIKE '%…%', with quotes doubled. For
-                    ' example, column Name and text O'Neil give [Name] like '%O''Neil%'. Empty
-                    ' text gives '%%', which matches every non-null value.
+                    ' Text columns match anywhere via LIKE '%…%', with quotes doubled and the
+                    ' wildcards * % [ ] bracketed by fEscapeLike. For example, column Name and text
+                    ' O'Neil give [Name] like '%O''Neil%'. Empty text gives '%%', which matches
+                    ' every non-null value.
                     strRowFilter = "[" & cboItems.SelectedItem.ToString() & "] like '%" & fEscapeLike(Me.txtItems.Text.Trim) & "%'"
                 Case "Int32", "Int64", "Decimal", "Double", "Boolean"
                     ' The text goes in unquoted. Empty or non-numeric text makes RowFilter throw,
