@@ -83,8 +83,8 @@ Public Class C007
 
     ''' <summary>
     ''' Besides checking, this leaves fDvModel filtered to the typed model and sets txtC002.Tag to
-    ''' its c001. Callers rely on fDvModel(0) and the Tag afterwards. fDvModel must already be built
-    ''' by fInitDvModel.
+    ''' its c001, loading its flow first when another model was loaded. Callers rely on fDvModel(0)
+    ''' and the Tag afterwards. fDvModel must already be built by fInitDvModel.
     ''' </summary>
     Private Function fExistsModel() As Boolean
         If txtC002.Text.Trim = "" Then Return False
@@ -94,6 +94,7 @@ Public Class C007
             txtC002.Focus()
             Return False
         Else
+            If txtC002.Tag & "" <> fDvModel.Item(0)("c001").ToString Then fLoadModelProcessList(fDvModel.Item(0)("c001"))
             txtC002.Tag = fDvModel.Item(0)("c001").ToString
             Return True
         End If
