@@ -162,6 +162,7 @@ Public Class I001
         End If
         '刪除舊行
         vOldRow.Delete()
+        tlSave.Enabled = True
         vOldRow = Nothing
         vNewRow = Nothing
     End Sub
@@ -204,6 +205,8 @@ Public Class I001
             fSortModelProcess()
             '更新行數據
             If fSysSet.gUpdateTable(fDtReWoProcess, vCmdText) Then
+                ' The route is read again so the rows just added carry their c001 for a later save.
+                fLoadReWoProcessList(Val(txtC002.Tag & ""))
                 tlSave.Enabled = False
                 sbInfo.Text = "OK"
             End If
@@ -309,6 +312,7 @@ Public Class I001
             fDtReWoProcess.Rows.Add(New Object() _
                 {0, Val(txtC002.Tag & ""), Val(tvwResult.SelectedNode.Name & ""), _
                   (fDtReWoProcess.Rows.Count + 1), "1", clsPublic.gUserLoginInfo.UserID})
+            tlSave.Enabled = True
         Catch ex As Exception
             sbInfo.Text = ex.Message.Trim
         End Try
@@ -338,6 +342,7 @@ Public Class I001
             End Try
             '刪除樹狀圖節點
             tvwC002.Nodes.Remove(tvwC002.SelectedNode)
+            tlSave.Enabled = True
         Catch ex As Exception
             sbInfo.Text = ex.Message.Trim
         End Try
