@@ -182,17 +182,18 @@ Public Class J001
             Return False
         End Try
     End Function
-    Private Sub fSaveDataItems()
-        If lstResult.Items.Count = 0 Then Exit Sub
+    Private Function fSaveDataItems() As Boolean
+        If lstResult.Items.Count = 0 Then Return True
         ' This uses the same select as the load in fLoadLstResultItems, so gUpdateTable maps the
         ' edited rows back to tbl044.
         Dim strSql As String = "select * from tbl044 where c002=" & Val(txtIsn.Tag & "") & " order by c001"
         Try
-            Call fSysSet.gUpdateTable(fDtRepairResult, strSql)
+            Return fSysSet.gUpdateTable(fDtRepairResult, strSql)
         Catch ex As Exception
             sbInfo.Text = ex.Message
+            Return False
         End Try
-    End Sub
+    End Function
     Protected Overrides Sub fBaseInitToolBar()
         MyBase.fBaseInitToolBar()
         tlAddNew.Enabled = False
@@ -218,9 +219,9 @@ Public Class J001
         ' the save fails.
         tlSave.Enabled = False
         sbInfo.Text = ""
-        If fSaveData() Then
-            ' Defect rows are written only after the header save has reported OK.
-            fSaveDataItems()
+        ' Defect rows are written only after the header save has reported OK. When they fail, the
+        ' repair stays on screen with the error.
+        If fSaveData() AndAlso fSaveDataItems() Then
             btnOK.Enabled = False
             btnFindBC005.Enabled = False
             fBaseClearItems()
