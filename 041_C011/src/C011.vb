@@ -373,6 +373,7 @@ Public Class C011
         sbInfo.Text = ""
         Select Case e.ColumnIndex
             Case 2
+                If e.RowIndex < 0 Then Exit Sub
                 If Trim(dgvResult.Item(0, e.RowIndex).Value & "") = "" Then Exit Sub
                 mWhere = "[編號] like '%" & dgvResult.Item(e.ColumnIndex - 1, e.RowIndex).Value & "%'"
                 Dim mResultList As DataQueryItems = fSysSet.gShowFormsSearchData(fDsResultSearch.Tables("PN"), 1, mWhere, 532, 438)
