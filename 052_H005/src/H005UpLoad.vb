@@ -337,7 +337,7 @@ Public Class H005UpLoad
                     ' SubItems 5 to 8 are the load time and the hidden Slot_ID, Tray_ID and
                     ' Operater_ID columns. lstResult.Tag must already hold the header id from
                     ' fSaveUpLoadMain, so the two calls must stay in this order. Each row is its
-                    ' own insert. If one fails, the Catch stops the loop without a message, rows
+                    ' own insert. If one fails, the Catch stops the loop and shows the error, rows
                     ' already written stay, and the timer stays off.
                     mStrSQL = "insert into tbl051(c002,c003,c004,c005,c006) values(" & Val(lstResult.Tag & "") & "," & Val(.Items(mRow).SubItems(6).Text & "") & "," & Val(.Items(mRow).SubItems(7).Text & "") & "," & Val(.Items(mRow).SubItems(8).Text & "") & ",'" & fSqlText(.Items(mRow).SubItems(5).Text.Trim) & "') "
                     fSysSet.gExecuteSQL(mStrSQL)
@@ -350,7 +350,7 @@ Public Class H005UpLoad
             sbInfo.Text = "上料完成!"
             timerUpload.Enabled = True
         Catch ex As Exception
-
+            sbInfo.Text = ex.Message.ToString.Trim & "!"
         End Try
     End Sub
     '----------------------------------------------------------------------------------------------
