@@ -842,7 +842,7 @@ Public Class clsPublic
     End Sub
 
     Public Function gStrConvertChsOrCht(ByVal ConvertString As String) As String
-        Dim strRet As String = ""
+        Dim strRet As String = ConvertString
         Select Case gUserLoginInfo.OSLocaleID
             Case 1028 '繁体
                 strRet = gStrConvertToChtOSCht(ConvertString)
