@@ -56,6 +56,12 @@ Public Class MasterGridTest
             Ui.Click(frm, "tlRefresh") : M.Find(frm, "txtC002", "M07")
             flow.SelectedNode = flow.Nodes(route("C")) : Ui.Click(frm, "btnUp") : M.Save(frm)
             Assert.Equal("CBA", Value(sql))
+            ' A model typed over the one loaded gets its own flow.
+            Exec("insert into tbl019(c002,c007) values('M07B','1')")
+            Ui.Click(frm, "tlRefresh") : M.Find(frm, "txtC002", "M07")
+            CType(Ui.Item(frm, "txtC002"), TextBox).Text = "M07B"
+            res.SelectedNode = res.Nodes(route("B")) : M.Raise(res, "DoubleClick") : M.Save(frm)
+            Assert.Equal({"CBA", "B"}, {Value(sql), Value(sql.Replace("'M07'", "'M07B'"))})
         End Using
     End Sub
 
@@ -103,6 +109,8 @@ Public Class MasterGridTest
             Ui.Click(frm, "tlAddNew") : M.Fill(frm, "txtC002", "F11")
             Assert.Equal("請輸入機種編號!", M.Save(frm))
             M.Find(frm, "txtC003", "M11")
+            ' A click on the header of the "..." column opens nothing (.NET raises it as row -1, Mono not at all).
+            frm.GetType().GetMethod("dgvResult_CellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(frm, {dgv, New DataGridViewCellEventArgs(2, -1)})
             M.Line(dgv, "S1", "P11A") : M.Line(dgv, "S2", "P11B") : M.Save(frm)
             Dim id = M.Id("tbl028", "F11")
             Assert.Equal("S1P11A,S2P11B", Value(sql & id))

@@ -18,6 +18,10 @@ Public Class ShopFloorReworkTest
         Assert.Equal("OK", Info(f))
         Dim seq = Function(n As Integer) Value($"select r.c002 from tbl021 x join tbl020 r on r.c001=x.c003 join tbl039 w on w.c001=x.c002 where x.c005='1' and w.c002='IAR' and x.c004={n}")
         Assert.Equal({"IA3", "IA1"}, {seq(1), seq(2)})
+        ' An edit after a save can be saved too.
+        Pick(f, "tvwC002", "IA3 IA3n")
+        Click(f, "tlSave")
+        Assert.Equal({"IA1", ""}, {seq(1), seq(2)})
         f.Close()
     End Sub
 
@@ -91,5 +95,19 @@ Public Class ShopFloorReworkTest
         f.Close()
         Assert.Equal("條碼[JA0001]應返回工藝別[JA1]!", Post("JA0001", "JA2"))
         Assert.Equal("OK", Post("JA0001", "JA1"))
+        ' A defect detail that cannot be written leaves the repair on screen, with the error.
+        Post("JA0002", "JA1")
+        Proc("usp_SaveTbl042_NG", "@c002", "JA0002", "@c003", St("JA2"), "@c004", Rt("JA2"), "@c007", 1)
+        Exec("insert into tbl044(c002,c003) select h.ID,c.c001 from v_t43 h,tbl023 c where h.Barcode='JA0002' and c.c003='JAE1'")
+        f = Show("J001")
+        Enter(f, "txtIsn", "JA0002")
+        CType(Ui.Item(f, "cboC004"), ComboBox).SelectedValue = "G03"
+        CType(Ui.Item(f, "lstResult"), ListView).Items(0).Selected = True
+        Ui.Item(f, "btxtC004").Text = New String("R"c, 51)
+        Click(f, "btnOK")
+        Click(f, "tlSave")
+        Assert.NotEqual("", Text(f, "txtC002"))
+        Assert.NotEqual("OK", Info(f))
+        f.Close()
     End Sub
 End Class

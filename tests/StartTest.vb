@@ -55,6 +55,13 @@ Public Class StartTest
         Assert.True(started)
     End Sub
 
+    ''' <summary>Under a system locale with no conversion of its own, texts are kept as they are.</summary>
+    <Fact>
+    Public Sub TextsKeptUnderAnotherLocale()
+        clsPublic.gUserLoginInfo.OSLocaleID = 1049
+        Assert.Equal("用戶", New clsPublic().gStrConvertChsOrCht("用戶"))
+    End Sub
+
     ''' <summary>The main window's tree holds every screen (and H003, D003); each entry opens with its Tag.</summary>
     <Fact>
     Public Sub MenuOpensEveryScreen()
